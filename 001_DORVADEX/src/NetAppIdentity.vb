@@ -351,7 +351,7 @@ Public Class NetAppIdentity
         Try
             My.Computer.FileSystem.WriteAllText(AppIdentityInfo.sAppKeyFile, lsKeyText, False)
         Catch ex As Exception
-            Call ShowMessage(AppMessageStyleEnum.appMessageStyleBox, AppMessageIconEnum.appMessageIconError, ":#204#:Non riesco a scrivere un file indispensabile per l'esecuzione, verificare che la cartella di installazione non sia protetta da scrittura.")
+            Call ShowMessage(AppMessageStyleEnum.OK_ok, AppMessageIconEnum.iconExclamation, ":#204#:Non riesco a scrivere un file indispensabile per l'esecuzione, verificare che la cartella di installazione non sia protetta da scrittura.")
             AppIdentityInfo.eStatus = AppIdentityStatusEnum.appIsStopped
         End Try
 
@@ -649,7 +649,7 @@ Public Class NetAppIdentity
                 Call ShowMessageOk(lsResponse)
             ElseIf Left(lsResponse, 4) = "MSG!" Then
                 lsResponse = Mid(lsResponse, 5).Trim
-                Call ShowMessage(AppMessageStyleEnum.appMessageStyleBox, AppMessageIconEnum.appMessageIconError, lsResponse)
+                Call ShowMessage(AppMessageStyleEnum.OK_ok, AppMessageIconEnum.iconExclamation, lsResponse)
                 IdentityWrite(True)
                 AppIdentityInfo.eStatus = AppIdentityStatusEnum.appIsStopped
             End If

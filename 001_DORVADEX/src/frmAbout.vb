@@ -161,14 +161,14 @@ Friend Class frmAbout
                     mbReturn = True
                     Me.Hide()
                 Else
-                    ShowMessage(AppMessageStyleEnum.amsOk, AppMessageIconEnum.amiError, ":#201#:Il codice di attivazione non è valido. Verificare di aver digitato il codice esattamente come ricevuto, caratteri di separazione compresi.")
+                    ShowMessage(AppMessageStyleEnum.OK_ok, AppMessageIconEnum.iconExclamation, ":#201#:Il codice di attivazione non è valido. Verificare di aver digitato il codice esattamente come ricevuto, caratteri di separazione compresi.")
                     AppKEY.Focus()
                 End If
             Else
-                ShowMessage(AppMessageStyleEnum.amsOk, AppMessageIconEnum.amiWarning, ":#202#:Digitare nella casella il codice di attivazione ricevuto.")
+                ShowMessage(AppMessageStyleEnum.OK_ok, AppMessageIconEnum.iconWarning, ":#202#:Digitare nella casella il codice di attivazione ricevuto.")
             End If
         Else
-            ShowMessage(AppMessageStyleEnum.amsOk, AppMessageIconEnum.amiError, ":#203#:Non posso registrare il codice di attivazione in assenza del codice di installazione (CID)")
+            ShowMessage(AppMessageStyleEnum.OK_ok, AppMessageIconEnum.iconExclamation, ":#203#:Non posso registrare il codice di attivazione in assenza del codice di installazione (CID)")
         End If
     End Sub
 

@@ -540,7 +540,7 @@ Public Class frmConfig
     End Sub
     '
     Private Sub grid_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles tgData_0.KeyPress, tgData_1.KeyPress
-        e.KeyChar = GridKeyPress(sender, e, EditTypeSimpleEnum.None)
+        e.KeyChar = GridKeyPress(sender, e, EditTypeSimpleEnum.bySystemType)
     End Sub
     '
     Private Sub grid_FilterButtonClick(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.ColEventArgs) Handles tgData_0.FilterButtonClick, tgData_1.FilterButtonClick

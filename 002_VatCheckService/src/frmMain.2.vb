@@ -78,7 +78,7 @@ Partial Public Class frmMain
             .iServerID = 0
 
             'azzera lo stato (se non inizializzato tramite AppIdentityStatus non funziona)
-            .eStatus = AppIdentityStatusEnum.Demonstrative
+            .eStatus = AppIdentityStatusEnum.appIsDemo
 
             'definisce le principali informazioni del prodotto
             .sAppName = "VatCheckService"
@@ -201,11 +201,11 @@ Partial Public Class frmMain
         Select Case AppIdentityInfo.eStatus
 
             'Tutto ok: passo avanti
-            Case AppIdentityStatusEnum.Ok
+            Case AppIdentityStatusEnum.appIsOk
                 Me.Cursor = Cursors.Default
 
                 'Electronic Unlocked Key: non presente
-            Case AppIdentityStatusEnum.Demonstrative
+            Case AppIdentityStatusEnum.appIsDemo
 
                 'Programma rimane aperto 
                 Me.Enabled = False
@@ -214,7 +214,7 @@ Partial Public Class frmMain
                 Me.Cursor = Cursors.Default
 
                 'The program cannot be execute. Exit
-            Case AppIdentityStatusEnum.TerminateExecution
+            Case AppIdentityStatusEnum.appIsStopped
                 Me.Enabled = False
                 ShowMessageOk(":#1002#:Spiacente, non posso procedere!")
                 Me.Close()
@@ -459,7 +459,7 @@ Partial Public Class frmMain
                     ' Only the first character of the combo text is used as the query ID. For
                     ' example, "3 - Customers" gives ItemID 3. CInt(Val()) turns any non-digit
                     ' into 0, so the SQL text always receives an integer.
-                    sMacroID = Left(cmbImport.Text, 1)
+                    sMacroID = Strings.Left(cmbImport.Text, 1)
                     oDataReaderVDB = Nothing
                     oDataReader = Nothing
 
@@ -573,7 +573,7 @@ Partial Public Class frmMain
 
         'chiede conferma all'utente
         If bContinue Then
-            bContinue = ShowMessage(AppMessageStyleEnum.Question, sMessage)
+            bContinue = ShowMessage(AppMessageStyleEnum.YesNo_yes, AppMessageIconEnum.iconQuestion, sMessage)
         End If
 
         'ricerco connessione esplizita
@@ -584,7 +584,7 @@ Partial Public Class frmMain
 
             'se continuo chiedo se mi posso connettere esplizitamente?
             If bContinue = False Then
-                bContinue = ShowMessage(AppMessageStyleEnum.ExclamationCancel, ":#1024#:La connessione internet non risulta attiva!||" & _
+                bContinue = ShowMessage(AppMessageStyleEnum.OkUndo_ok, AppMessageIconEnum.iconExclamation, ":#1024#:La connessione internet non risulta attiva!||" & _
                                         "Verificare, attivare o ripristinare la connessione ad internet " & _
                                         "prima di procedere facendo click su 'Ok', altrimenti " & _
                                         "annullare l'operazione.")
@@ -630,7 +630,7 @@ Partial Public Class frmMain
                 ' The country prefix is removed only when it matches the selected requester
                 ' country. For example, with country IT, "IT12345678901" becomes "12345678901". A
                 ' number with a different prefix is passed on unchanged.
-                If Left(AppInfo.sRequesterVatNumber, 2) = AppInfo.sRequesterCountryCode Then
+                If Strings.Left(AppInfo.sRequesterVatNumber, 2) = AppInfo.sRequesterCountryCode Then
                     AppInfo.sRequesterVatNumber = Mid(AppInfo.sRequesterVatNumber, 3).Trim
                 End If
             End If
@@ -705,7 +705,7 @@ Partial Public Class frmMain
 
                         'la verifica non ha dato problemi, ma la limitazione demo?
                         If VATCheck(sVatNumber, bRequesterVat) Then
-                            If AppIdentityInfo.eStatus = AppIdentityStatusEnum.Demonstrative Then
+                            If AppIdentityInfo.eStatus = AppIdentityStatusEnum.appIsDemo Then
                                 iChecked += 1
                                 ' In demo mode only checks that succeed are counted, and the count
                                 ' restarts at zero on every click. With miMaxDemoChecked = 3 the
@@ -730,7 +730,7 @@ Partial Public Class frmMain
 
                         'la verifica non ha dato problemi, ma la limitazione demo?
                         If VATCheck(sVatNumber, bRequesterVat) Then
-                            If AppIdentityInfo.eStatus = AppIdentityStatusEnum.Demonstrative Then
+                            If AppIdentityInfo.eStatus = AppIdentityStatusEnum.appIsDemo Then
                                 iChecked += 1
                                 ' Same demo limit as the selected-rows loop: the third successful
                                 ' check ends the run and sets bMaxDemoReach, which later triggers

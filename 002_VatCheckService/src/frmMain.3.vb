@@ -22,7 +22,7 @@ Partial Public Class frmMain
           lbExit = True
         End If
       Case "reset"
-        If ShowMessage(AppMessageStyleEnum.YesNo, ":#1003#:Ripristino le impostazioni del software azzerando tutti i parametri di configurazione.") Then
+        If ShowMessage(AppMessageStyleEnum.YesNo_yes, ":#1003#:Ripristino le impostazioni del software azzerando tutti i parametri di configurazione.") Then
           AppInfoReset()
           lbExit = True
         End If
@@ -70,7 +70,7 @@ Partial Public Class frmMain
         ' Supplies the print date that fills {0} in the title.
         AppSharedSet(0, Format(Now, AppSettings.sDateFormat))
         lsMessage = LocalizeMessage(":#1050#:Verifica partite I.V.A. comunitarie - stampato il {0}")
-        TGrid_Command(GridCommandEnum.PrintPreview, tgData, Me, lsMessage)
+        TGrid_Command(GridCommandEnum.DataPrint, tgData, Me, lsMessage)
         Cursor = Cursors.Default
 
       Case "group"
@@ -98,11 +98,11 @@ Partial Public Class frmMain
 
       Case "export"
         Cursor = Cursors.WaitCursor
-        TGrid_Command(GridCommandEnum.ExportComma, tgData, Me)
+        TGrid_Command(GridCommandEnum.DataExport, tgData, Me)
         Cursor = Cursors.Default
 
       Case "clear"
-        If ShowMessage(AppMessageStyleEnum.YesNo, ":#1051#:Cancello il contenuto delle colonne relative all'esito della verifica.") Then
+        If ShowMessage(AppMessageStyleEnum.YesNo_yes, ":#1051#:Cancello il contenuto delle colonne relative all'esito della verifica.") Then
           Cursor = Cursors.WaitCursor
           ' Only the result columns are reset. Numbers, info, names and addresses are kept.
           lsSql = "UPDATE VatData Set VatDate = NULL, VatChecked = 0, VatOk = 0, VatErr = 0, VatValue = '', VatRequestID = ''"
@@ -113,7 +113,7 @@ Partial Public Class frmMain
         End If
 
       Case "delete"
-        If ShowMessage(AppMessageStyleEnum.YesNo, ":#1052#:Elimino l'intero contenuto dell'elenco") Then
+        If ShowMessage(AppMessageStyleEnum.YesNo_yes, ":#1052#:Elimino l'intero contenuto dell'elenco") Then
           Cursor = Cursors.WaitCursor
           VatDataDelete()
           Cursor = Cursors.Default
@@ -277,7 +277,7 @@ Partial Public Class frmMain
                   Else
                     AppSharedSet(0, lsVatCountry)
                     '--- Quando il service del pese di appartenenza non risponde propongo la possibilità di non verificare le I.V.A. di tale nazione
-                    lbReturn = ShowMessage(AppMessageStyleEnum.YesNoQuestion, ":#1035#:Il servizio dello Stato Membro ({0}) non è al momento disponibile.||Continuo escludendo le Partite I.V.A. che iniziano con {0}?||(rispondendo NO la verifica verrà interrotta)")
+                    lbReturn = ShowMessage(AppMessageStyleEnum.YesNo_yes, AppMessageIconEnum.iconQuestion, ":#1035#:Il servizio dello Stato Membro ({0}) non è al momento disponibile.||Continuo escludendo le Partite I.V.A. che iniziano con {0}?||(rispondendo NO la verifica verrà interrotta)")
                     ' If the user says no, lbReturn stays False and lsInfo is already filled, so
                     ' the generic technical-error text is not used.
                     If lbReturn Then
@@ -303,7 +303,7 @@ Partial Public Class frmMain
                 Else
                   ' If the user says yes, the call is repeated without counting a retry. If the
                   ' user says no, the run stops and the generic technical-error text is stored.
-                  lbReturn = ShowMessage(AppMessageStyleEnum.YesNoWarning, ":#1038#:Il servizio WEB del VIES non ha risposto in tempo utile alla richiesta, è probabile che in questo momento non sia disponibile oppure che esistano disfunzioni sulla rete.")
+                  lbReturn = ShowMessage(AppMessageStyleEnum.YesNo_yes, AppMessageIconEnum.iconWarning, ":#1038#:Il servizio WEB del VIES non ha risposto in tempo utile alla richiesta, è probabile che in questo momento non sia disponibile oppure che esistano disfunzioni sulla rete.")
                   If lbReturn Then
                     Continue Do
                   End If
@@ -321,7 +321,7 @@ Partial Public Class frmMain
                   Application.DoEvents()
                   Delay(AppInfo.iRetryAfter)
                 Else
-                  lbReturn = ShowMessage(AppMessageStyleEnum.YesNoWarning, ":#1040#:Il servizio WEB del VIES segnala di essere troppo occupato per processare la richiesta. E' probabile che in questo momento la quantità di connessioni/richieste sia eccessiva.")
+                  lbReturn = ShowMessage(AppMessageStyleEnum.YesNo_yes, AppMessageIconEnum.iconWarning, ":#1040#:Il servizio WEB del VIES segnala di essere troppo occupato per processare la richiesta. E' probabile che in questo momento la quantità di connessioni/richieste sia eccessiva.")
                   If Not lbReturn Then
                     Exit Do
                   End If
@@ -484,7 +484,7 @@ Partial Public Class frmMain
       ' After a failed write, the return value is the user's choice of whether to continue the
       ' import.
       If Not lbReturn Then
-        lbReturn = ShowMessage(AppMessageStyleEnum.YesNoError, ":#1053#:Si è verificato un problema, continuo l'importazione dei dati?")
+        lbReturn = ShowMessage(AppMessageStyleEnum.YesNo_yes, AppMessageIconEnum.iconExclamation, ":#1053#:Si è verificato un problema, continuo l'importazione dei dati?")
       End If
     End If
 
@@ -613,7 +613,7 @@ Partial Public Class frmMain
       moDataTable.Clear()
       lnRowCount = moDataAdapter.Fill(moDataTable)
       tgData.SetDataBinding(moDataTable, "", True)
-      TGrid_Style(tgData)
+      TGrid_Style(tgData, True)
       With tgData
         .AllowAddNew = True
         .AllowUpdate = True

@@ -99,7 +99,7 @@ Partial Public Class frmMain
     Private Sub grid_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tgData.KeyPress
 
         Dim oGrid As C1TrueDBGrid = sender
-        e.KeyChar = GridKeyPress(oGrid, e, EditTypeSimpleEnum.Standard)
+        e.KeyChar = GridKeyPress(oGrid, e, EditTypeSimpleEnum.bySystemType)
         sender = oGrid
 
     End Sub
@@ -220,11 +220,11 @@ Partial Public Class frmMain
             Case "ColsOpenAll".ToLower
                 Call TGrid_Command(GridCommandEnum.ColsOpenAll, tgData, Me, "", False)
             Case "SelRows".ToLower
-                Call TGrid_Command(GridCommandEnum.RowsSelectAll, tgData, Me, "", False)
+                Call TGrid_Command(GridCommandEnum.SelRows, tgData, Me, "", False)
             Case "SelCols".ToLower
-                Call TGrid_Command(GridCommandEnum.ColsSelectAll, tgData, Me, "", False)
+                Call TGrid_Command(GridCommandEnum.SelCols, tgData, Me, "", False)
             Case "HideSelCols".ToLower
-                Call TGrid_Command(GridCommandEnum.ColsHideSelected, tgData, Me, "", False)
+                Call TGrid_Command(GridCommandEnum.HideSelCols, tgData, Me, "", False)
             Case "AllowSortOff".ToLower
                 Call TGrid_Command(GridCommandEnum.AllowSortOff, tgData, Me, "", False)
             Case "AllowSortOn".ToLower

@@ -72,7 +72,7 @@ Public Class NetAppOLEDB
     ''' <remarks>Nel caso di record non trovato restituisce DBNull.Value</remarks>
     Public Shared Function OleDbRead(ByVal psSql As String, _
                                    ByVal psConnect As String, _
-                                   Optional ByVal peRetValueAs As AppConvertAsEnum = AppConvertAsEnum.None) As Object
+                                   Optional ByVal peRetValueAs As AppConvertAsEnum = AppConvertAsEnum.NoConvert) As Object
 
         Dim oRet As Object = Nothing
         Dim oCmd As OleDbCommand = Nothing
@@ -116,7 +116,7 @@ Public Class NetAppOLEDB
     Public Shared Function OleDbRead(ByVal psSql As String, _
                                    ByVal psConnect As String, _
                                    ByVal psFieldRet As String, _
-                                   Optional ByVal peRetValueAs As AppConvertAsEnum = AppConvertAsEnum.None) As Object
+                                   Optional ByVal peRetValueAs As AppConvertAsEnum = AppConvertAsEnum.NoConvert) As Object
 
         Dim bOk As Boolean = True
         Dim oRet As Object = Nothing

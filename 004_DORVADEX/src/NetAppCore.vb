@@ -3401,6 +3401,11 @@ Public Class NetAppCore
 		isDecimal = 6
 	End Enum
 
+	''' <summary> fixed indexes of the shared values set by AppSharedSet </summary>
+	Public Enum AppSharedGetEnum As Integer
+		appEmail = 100
+	End Enum
+
 	Public Enum EditTypeSimpleEnum As Integer
 		bySystemType = 0
 		editInteger = 1

@@ -108,7 +108,7 @@ Partial Public Class frmDataReport
             'log
             AppSharedSet(0, "XML")
 
-            ShowMessage(AppMessageStyleEnum.ShowProgressBar, ":#117#:Esportazione dati su file {0} in corso ...")
+            ShowMessage(AppMessageStyleEnum.WAIT_box, ":#117#:Esportazione dati su file {0} in corso ...")
 
             Dim loColumn As C1.Win.C1TrueDBGrid.C1DataColumn
             Dim loTypeIs As AppObjectTypeIsEnum
@@ -248,7 +248,7 @@ Partial Public Class frmDataReport
 
                         'faccio vedere il progress
                         AppSharedSet(0, lnRow.ToString & "/" & lnTotalRows.ToString)
-                        ShowMessage(AppMessageStyleEnum.ShowProgressBar, ":#118#:Esportazione record {0}")
+                        ShowMessage(AppMessageStyleEnum.WAIT_box, ":#118#:Esportazione record {0}")
 
                         ' Moving the Bookmark makes loColumn.Value return the selected row's
                         ' values, and it leaves the grid's current row on the last selection.
@@ -295,7 +295,7 @@ Partial Public Class frmDataReport
         End If
 
         ' The progress bar is cleared in every case, including after a failure.
-        ShowMessage(AppMessageStyleEnum.ShowProgressBar, "")
+        ShowMessage(AppMessageStyleEnum.WAIT_box, "")
 
         'messaggio finale
         If lbSuccess Then
@@ -381,7 +381,7 @@ Partial Public Class frmDataReport
             'log
             AppSharedSet(0, "XML.XLS")
 
-            ShowMessage(AppMessageStyleEnum.ShowProgressBar, ":#117#:Esportazione dati su file {0} in corso ...")
+            ShowMessage(AppMessageStyleEnum.WAIT_box, ":#117#:Esportazione dati su file {0} in corso ...")
 
             Dim loColumn As C1.Win.C1TrueDBGrid.C1DataColumn
             Dim loTypeIs As AppObjectTypeIsEnum
@@ -487,7 +487,7 @@ Partial Public Class frmDataReport
                         lnRow += 1
                         lnSheetRow += 1
                         AppSharedSet(0, lnRow.ToString & "/" & lnTotalRows.ToString)
-                        ShowMessage(AppMessageStyleEnum.ShowProgressBar, ":#118#:Esportazione record {0}")
+                        ShowMessage(AppMessageStyleEnum.WAIT_box, ":#118#:Esportazione record {0}")
 
                         ' create new worksheet after 64k records
                         If lnSheetRow = 64000 Then
@@ -547,7 +547,7 @@ Partial Public Class frmDataReport
                     For RowNr As Integer = 0 To lnRowSelecteds - 1
                         lnRow += 1
                         AppSharedSet(0, lnRow.ToString & "/" & lnTotalRows.ToString)
-                        ShowMessage(AppMessageStyleEnum.ShowProgressBar, ":#118#:Esportazione record {0}")
+                        ShowMessage(AppMessageStyleEnum.WAIT_box, ":#118#:Esportazione record {0}")
 
                         poGrid.Bookmark = poGrid.SelectedRows(RowNr)
                         loStream.WriteLine("<Row>")
@@ -588,7 +588,7 @@ Partial Public Class frmDataReport
             loStream = Nothing
         End If
 
-        ShowMessage(AppMessageStyleEnum.ShowProgressBar, "")
+        ShowMessage(AppMessageStyleEnum.WAIT_box, "")
 
         'messaggio finale
         If lbSuccess Then
@@ -639,11 +639,11 @@ Partial Public Class frmDataReport
                         lsYear = .Year.ToString()
                         ' Right("00" & 3, 2) gives "03". Two-digit values pass through
                         ' unchanged.
-                        lsMonth = Right("00" & .Month.ToString(), 2)
-                        lsDay = Right("00" & .Day.ToString(), 2)
-                        lsHour = Right("00" & .Hour.ToString(), 2)
-                        lsMinute = Right("00" & .Minute.ToString(), 2)
-                        lsSecond = Right("00" & .Second.ToString(), 2)
+                        lsMonth = Strings.Right("00" & .Month.ToString(), 2)
+                        lsDay = Strings.Right("00" & .Day.ToString(), 2)
+                        lsHour = Strings.Right("00" & .Hour.ToString(), 2)
+                        lsMinute = Strings.Right("00" & .Minute.ToString(), 2)
+                        lsSecond = Strings.Right("00" & .Second.ToString(), 2)
                     End With
                     ' Milliseconds are always written as ".000". For example, month 3, day 5,
                     ' 9:07:03 gives "-03-05T09:07:03.000" after the year. The year is not

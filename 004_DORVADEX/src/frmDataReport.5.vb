@@ -115,7 +115,7 @@ Partial Public Class frmDataReport
 
       '*** crea l'intestazione descrittiva del file ***
       AppSharedSet(0, "WAF")
-      ShowMessage(AppMessageStyleEnum.Process, ":#117#:Esportazione dati su file {0} in corso ...")
+      ShowMessage(AppMessageStyleEnum.WAIT_box, ":#117#:Esportazione dati su file {0} in corso ...")
 
       '*** inizializza il vettore dei caratteri di controllo ***
       For liCol = 1 To 31
@@ -178,7 +178,7 @@ Partial Public Class frmDataReport
               '*** estrae i valori delle singole colonne e costruisce la riga definitiva da esportare ***
               liRow = (liRow + 1)
               AppSharedSet(0, liRow.ToString() & "/" & liTotal.ToString())
-              ShowMessage(AppMessageStyleEnum.Process, ":#118#:Esportazione record {0}")
+              ShowMessage(AppMessageStyleEnum.WAIT_box, ":#118#:Esportazione record {0}")
               '*** attraversa tutte le colonne della table ***
               lsLine = ""
               ' In this branch the fields follow the DataTable's columns. The column definition
@@ -263,7 +263,7 @@ Partial Public Class frmDataReport
             For liCol = 0 To (liCount - 1)
               liRow = (liRow + 1)
               AppSharedSet(0, liRow.ToString() & "/" & liTotal.ToString())
-              ShowMessage(AppMessageStyleEnum.Process, ":#118#:Esportazione record {0}")
+              ShowMessage(AppMessageStyleEnum.WAIT_box, ":#118#:Esportazione record {0}")
               '*** estrae i valori delle singole colonne e costruisce la riga definitiva da esportare ***
               lsLine = ""
               ' Moving the bookmark makes the selected row the current one, so loColumn.Value
@@ -312,7 +312,7 @@ Partial Public Class frmDataReport
       End If
 
       '*** fine ***
-      ShowMessage(AppMessageStyleEnum.Process, "")
+      ShowMessage(AppMessageStyleEnum.WAIT_box, "")
 
       '*** restituisce valori ***
       AppSharedSetValues({"WAF", lsFileName, liTotal.ToString()})
@@ -430,7 +430,7 @@ Partial Public Class frmDataReport
     If (lbResult = True) Then
       ' The suffix is read before upper-casing. "X" turns on both the header line and the table
       ' definition, while "H" turns on the header line only.
-      llCom = (Right(psCsvFormat, 1) = "H" Or Right(psCsvFormat, 1) = "X")
+      llCom = (Strings.Right(psCsvFormat, 1) = "H" Or Strings.Right(psCsvFormat, 1) = "X")
       lbTable = (Right(psCsvFormat, 1) = "X")
       psCsvFormat = psCsvFormat.ToUpper
       ' A format not listed here leaves both the separator and the delimiter empty.
@@ -463,7 +463,7 @@ Partial Public Class frmDataReport
 
       '*** crea l'intestazione descrittiva del file ***
       AppSharedSet(0, "CSV")
-      ShowMessage(AppMessageStyleEnum.Process, ":#117#:Esportazione dati su file {0} in corso ...")
+      ShowMessage(AppMessageStyleEnum.WAIT_box, ":#117#:Esportazione dati su file {0} in corso ...")
 
       '*** crea l'intestazione descrittiva del file ***
       lsDataColumns = ""
@@ -545,7 +545,7 @@ Partial Public Class frmDataReport
               '*** estrae i valori delle singole colonne e costruisce la riga definitiva da esportare ***
               liRow = (liRow + 1)
               AppSharedSet(0, liRow.ToString() & "/" & liTotal.ToString())
-              ShowMessage(AppMessageStyleEnum.Process, ":#118#:Esportazione record {0}")
+              ShowMessage(AppMessageStyleEnum.WAIT_box, ":#118#:Esportazione record {0}")
               '*** attraversa tutte le colonne della table ***
               lsDataColumn = ""
               For Each loDataColumn In loTable.Columns
@@ -589,7 +589,7 @@ Partial Public Class frmDataReport
             For liFld = 0 To (liCount - 1)
               liRow = (liRow + 1)
               AppSharedSet(0, liRow.ToString() & "/" & liTotal.ToString())
-              ShowMessage(AppMessageStyleEnum.Process, ":#118#:Esportazione record {0}")
+              ShowMessage(AppMessageStyleEnum.WAIT_box, ":#118#:Esportazione record {0}")
               '*** estrae i valori delle singole colonne e costruisce la riga definitiva da esportare ***
               lsDataColumn = ""
               poGrid.Bookmark = poGrid.SelectedRows(liFld)
@@ -618,7 +618,7 @@ Partial Public Class frmDataReport
       End If
 
       '*** fine ***
-      ShowMessage(AppMessageStyleEnum.Process, "")
+      ShowMessage(AppMessageStyleEnum.WAIT_box, "")
 
       '*** restituisce valori ***
       AppSharedSetValues({"CSV", lsFileName, liTotal.ToString()})
@@ -719,18 +719,18 @@ Partial Public Class frmDataReport
 #Region " FORM EVENT "
 
   Private Sub mcC1PrintDocument_DocumentStarting(ByVal sender As Object, ByVal e As System.EventArgs) Handles mcC1PrintDocument.DocumentStarting
-    ShowMessage(AppMessageStyleEnum.Process, ":#105#:... elaborazione in corso ...")
+    ShowMessage(AppMessageStyleEnum.WAIT_box, ":#105#:... elaborazione in corso ...")
   End Sub
 
   Private Sub mcC1PrintDocument_DocumentEnded(ByVal sender As Object, ByVal e As System.EventArgs) Handles mcC1PrintDocument.DocumentEnded
-    ShowMessage(AppMessageStyleEnum.Process, "")
+    ShowMessage(AppMessageStyleEnum.WAIT_box, "")
   End Sub
 
   Private Sub mcC1PrintDocument_LongOperation(ByVal sender As Object, ByVal e As C1.C1Preview.LongOperationEventArgs) Handles mcC1PrintDocument.LongOperation
     ' e.Complete is a fraction that is scaled to a percentage. For example, 0.456 becomes 46, and
     ' CInt rounds halves to even, so 0.125 gives 12.
     AppSharedSet(0, CInt(e.Complete * 100).ToString())
-    ShowMessage(AppMessageStyleEnum.Process, ":#106#:... {0}% completato ...")
+    ShowMessage(AppMessageStyleEnum.WAIT_box, ":#106#:... {0}% completato ...")
   End Sub
 
 #End Region

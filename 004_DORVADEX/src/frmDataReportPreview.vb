@@ -52,7 +52,7 @@ Public Class frmDataReportPreview
 
         Catch ex As Exception
             bNoError = False
-            ShowMessage(AppMessageStyleEnum.INFO_MESSAGE, "")
+            ShowMessage(AppMessageStyleEnum.WAIT_box, "")
             ShowError(ex.Message, psErrorInfoEx)
         End Try
 
@@ -60,7 +60,7 @@ Public Class frmDataReportPreview
             LocalizeApply(AppSettings.sLanguage, Me, Nothing, Nothing)
         End If
 
-        ShowMessage(AppMessageStyleEnum.INFO_MESSAGE, "")
+        ShowMessage(AppMessageStyleEnum.WAIT_box, "")
 
         If bNoError Then
 

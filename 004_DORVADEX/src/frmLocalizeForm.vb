@@ -136,7 +136,7 @@ Public Class frmLocalizeForm
         ' from the store.
         bChanged = mbChanged
         If bChanged Then
-            bChanged = ShowMessage(AppMessageStyleEnum.OkNo, "Data has changed, save current language before changing it?")
+            bChanged = ShowMessage(AppMessageStyleEnum.OkUndo_ok, "Data has changed, save current language before changing it?")
         End If
         If bChanged Then cmdSave_Click(Nothing, Nothing)
 
@@ -208,7 +208,7 @@ Public Class frmLocalizeForm
         Dim bOk As Boolean = True
 
         If mbChanged Then
-            bOk = ShowMessage(AppMessageStyleEnum.YesNo, "Data has changed, do you quit without saving?")
+            bOk = ShowMessage(AppMessageStyleEnum.YesNo_yes, "Data has changed, do you quit without saving?")
         End If
         If bOk Then
             mbReturnOk = False
