@@ -66,14 +66,14 @@ Partial Public Class frmMain
         Me.KeyPreview = True
 
         'determina le path utilizzate per la gestione delle informazioni e dei parametri
-        With AppInfo
+        With New AppInfo
             .sPathBin = My.Application.Info.DirectoryPath
             .sAppFileVDB = .sPathBin & "\System.vdb"
         End With
 
         'carica le informazioni relative alla applicazione che devo conoscere prima di leggere la 
         'chiave di sicurezza. Il resto verrà letto dopo se tutto a posto
-        With AppIdentityInfo
+        With New AppIdentityInfo
             'definisce le principali informazioni del prodotto
             .iServerID = 0
 
@@ -162,7 +162,7 @@ Partial Public Class frmMain
         End If
 
         'Impostazioni importazione dati
-        With AppInfo
+        With New AppInfo
             lblImport.Text = IIf(.sAppDataFrom = "FILE", "FILE", "QUERY")
             ' A value other than FILE or DATABASE matches neither branch, so the combo stays
             ' disabled as set above.
@@ -308,7 +308,7 @@ Partial Public Class frmMain
         ' This repeats the setup done at load, so the label and combo follow the AppInfo values as
         ' they are after the dialog closes.
         lblImport.Text = IIf(AppInfo.sAppDataFrom = "FILE", "FILE", "QUERY")
-        With AppInfo
+        With New AppInfo
             Select Case .sAppDataFrom
                 Case "FILE"
                     cmbImport.Enabled = False

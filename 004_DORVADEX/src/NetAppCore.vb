@@ -3401,9 +3401,10 @@ Public Class NetAppCore
 		isDecimal = 6
 	End Enum
 
-	''' <summary> fixed indexes of the shared values set by AppSharedSet </summary>
+	''' <summary> named indexes of the shared values set by AppSharedSet: both are the {0} of the message that follows </summary>
 	Public Enum AppSharedGetEnum As Integer
-		appEmail = 100
+		appEmail = 0
+		grid_ExportFile = 0
 	End Enum
 
 	Public Enum EditTypeSimpleEnum As Integer

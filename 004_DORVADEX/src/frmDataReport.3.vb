@@ -22,7 +22,7 @@ Partial Public Class frmDataReport
     Dim lsMsgWait As String
     Dim lsTrayCell As String
 
-    Const llMsgStyleRollBar As Integer = 8
+    Const llMsgStyleRollBar As AppMessageStyleEnum = AppMessageStyleEnum.WAIT_box
 
     '--- intestazione sulla pagina stampata
     lsMsgWait = IIf(AppSettings.bLanguageIsITA, " ... generazione anteprima ...", " ... processing preview ...")
@@ -155,7 +155,7 @@ Partial Public Class frmDataReport
     Dim lsExportFile As String
     Dim lsExportFormat As String
 
-    Const llMsgStyleRollBar As Integer = 8
+    Const llMsgStyleRollBar As AppMessageStyleEnum = AppMessageStyleEnum.WAIT_box
 
     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 
@@ -186,7 +186,7 @@ Partial Public Class frmDataReport
         lsExportFile = lsDrive & "\" & lsExportFile
       End If
       If lsFileExt.ToLower <> lsExportFormatFileExt.ToLower Then
-        ShowMessage(9, ":#107#:Attenzione, l'estensione del file é stata sostituita perchè incoerente con il formato di esportazione.")
+        ShowMessage(AppMessageStyleEnum.WAIT_popup, ":#107#:Attenzione, l'estensione del file é stata sostituita perchè incoerente con il formato di esportazione.")
       ElseIf lsFileExt = "" Then
         '--- se il nome del file non ha estensione la aggiunge
         lsExportFile = lsExportFile & "." & lsFileExt
@@ -203,7 +203,7 @@ Partial Public Class frmDataReport
           If My.Computer.FileSystem.FileExists(lsExportFile) = True Then
             ' The reply to the overwrite question becomes llResult, so answering no stops the
             ' export.
-            llResult = ShowMessage(5, ":#108#:Il file esiste già, lo sovrascrivo?")
+            llResult = ShowMessage(AppMessageStyleEnum.YesNo_no, ":#108#:Il file esiste già, lo sovrascrivo?")
             If llResult Then
               Try
                 My.Computer.FileSystem.DeleteFile(lsExportFile, _
@@ -225,7 +225,7 @@ Partial Public Class frmDataReport
             llResult = False
             ShowError(ex.Message)
           End Try
-          ShowMessage(9, "")
+          ShowMessage(AppMessageStyleEnum.WAIT_popup, "")
         End If
       End If
 
@@ -343,7 +343,7 @@ Partial Public Class frmDataReport
     If llResult Then
       Select Case lsExportFormat.ToUpper
         Case "PDF", "RTF", "DOCX", "HTML"
-          AppSharedSet(AppGlobalKey.grid_ExportFile, lsExportFile)
+          AppSharedSet(AppSharedGetEnum.grid_ExportFile, lsExportFile)
           ShowMessageOk(":#111#:Esportazione sul file {0} conclusa.")
       End Select
     End If
@@ -511,7 +511,7 @@ Partial Public Class frmDataReport
       If FileNameToken(lsExportFile, AppFileNameTokenEnum.FileExtension).ToLower <> lsExportFormatFileExt Then
         '--- sostituisce l'estensione corretta del file
         lsExportFile = ExportFileExtensionReplace(lsExportFile, lsExportFormat)
-        ShowMessage(9, ":#107#:Attenzione, l'estensione del file é stata sostituita perchè incoerente con il formato di esportazione.")
+        ShowMessage(AppMessageStyleEnum.WAIT_popup, ":#107#:Attenzione, l'estensione del file é stata sostituita perchè incoerente con il formato di esportazione.")
       End If
       RptExportFile.Text = lsExportFile
     End If

@@ -431,7 +431,7 @@ Partial Public Class frmDataReport
       ' The suffix is read before upper-casing. "X" turns on both the header line and the table
       ' definition, while "H" turns on the header line only.
       llCom = (Strings.Right(psCsvFormat, 1) = "H" Or Strings.Right(psCsvFormat, 1) = "X")
-      lbTable = (Right(psCsvFormat, 1) = "X")
+      lbTable = (Strings.Right(psCsvFormat, 1) = "X")
       psCsvFormat = psCsvFormat.ToUpper
       ' A format not listed here leaves both the separator and the delimiter empty.
       Select Case psCsvFormat
