@@ -6,6 +6,23 @@ Namespace ComponentFactory.Krypton.Toolkit
     Public Class KryptonForm
         Inherits Form
         Public Property PaletteMode As PaletteMode
+        ''' <summary>
+        ''' As on Windows, a new border keeps the client size: Mono left out the caption of a tool window whose
+        ''' ControlBox was already off, so it is switched on while the border changes.
+        ''' </summary>
+        Public Shadows Property FormBorderStyle As FormBorderStyle
+            Get
+                Return MyBase.FormBorderStyle
+            End Get
+            Set(value As FormBorderStyle)
+                Dim oClient As Size = ClientSize
+                Dim bControlBox As Boolean = ControlBox
+                ControlBox = True
+                MyBase.FormBorderStyle = value
+                ClientSize = oClient
+                ControlBox = bControlBox
+            End Set
+        End Property
     End Class
 
     ''' <summary>A panel; StateCommon.Color1 and StateCommon.Image become its back colour and image.</summary>
