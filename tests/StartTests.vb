@@ -5,7 +5,7 @@ Public Class StartTests
     Public Sub MainFormLoadsFromTheShippedDatabase()
         FreshStart()
         Using oAnswers As New Answers(Answers.Click("cmdOk"), Answers.Click("cmdOk"))
-            Dim oForm As VatCheckService.frmMain = OpenMain(oAnswers)
+            Dim oForm As VatCheckService.frmMain = OpenMain(oAnswers, 2)
             ' first start: the international settings dialog, then the About dialog of demo mode
             Assert.StartsWith("Language and settings", oAnswers.Texts(0))
             Assert.Equal("ENG", Sql("SELECT ItemValue FROM AppInfo WHERE ItemID = 'Language'"))

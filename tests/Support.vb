@@ -35,13 +35,23 @@ Friend Module Support
         End Using
     End Function
 
-    ''' <summary> Shows the program's main form as the program does (Load, then Shown) and answers its windows. </summary>
-    Friend Function OpenMain(ByVal poAnswers As Answers) As VatCheckService.frmMain
+    ''' <summary>
+    ''' Shows the program's main form as the program does (Load, then Shown), answering its start windows (the About
+    ''' dialog of demo mode; on a first start the international settings before it).
+    ''' </summary>
+    Friend Function OpenMain(ByVal poAnswers As Answers, Optional ByVal pnWindows As Integer = 1) As VatCheckService.frmMain
         Dim oForm As New VatCheckService.frmMain
+        Dim nSeen As Integer = poAnswers.Texts.Count + pnWindows
         oForm.Show()
-        Pump(Function() Not oForm.Visible OrElse oForm.Enabled AndAlso poAnswers.Pending = 0)
+        Pump(Function() Not oForm.Visible OrElse oForm.Enabled AndAlso poAnswers.Texts.Count >= nSeen)
         Return oForm
     End Function
+
+    ''' <summary> Clicks a tool strip or menu item as the mouse does: its strip raises ItemClicked. </summary>
+    Friend Sub ClickItem(ByVal poItem As ToolStripItem)
+        CallPrivate(poItem.Owner, "OnItemClicked", New ToolStripItemClickedEventArgs(poItem))
+        Application.DoEvents()
+    End Sub
 
     ''' <summary> Processes window messages until the condition holds (at most 30 s). </summary>
     Friend Sub Pump(ByVal pCondition As Func(Of Boolean))
