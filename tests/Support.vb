@@ -91,6 +91,13 @@ Friend Class Answers
         moTimer.Start()
     End Sub
 
+    ''' <summary> Queues more answers, after those still pending. </summary>
+    Friend Sub Add(ParamArray paAnswers As Action(Of Form)())
+        For Each oAnswer As Action(Of Form) In paAnswers
+            moQueue.Enqueue(oAnswer)
+        Next
+    End Sub
+
     Friend ReadOnly Property Pending As Integer
         Get
             Return moQueue.Count

@@ -332,7 +332,7 @@ Partial Public Class frmMain
               ElseIf InStr(lsMessage, "INVALID_INPUT", CompareMethod.Text) Then
                 ' Invalid input does not stop the run. lbValid is False and a message is present,
                 ' so the number is recorded as an error.
-                lsMessage = ":#1041#:Codice dello Stato Membro non valido, oppure numero di Partita I.V.A. assente."
+                lsMessage = LocalizeMessage(":#1041#:Codice dello Stato Membro non valido, oppure numero di Partita I.V.A. assente.")
                 lbReturn = True
               End If
             End If
