@@ -60,6 +60,7 @@ Public Class VatCheckTests
             ' the demo limit: the fourth number is not checked, its earlier result reset; the demo message, then About
             Assert.Equal("000   ", Result("LU12345678"))
             Assert.Contains("Questa è una versione dimostrativa", oAnswers.Texts(oAnswers.Texts.Count - 2))
+            Assert.True(oForm.Enabled)
             Assert.Contains("VIA DEGLI ESEMPI 12" & vbCrLf & "20100 MILANO MI", CStr(Sql("SELECT VatAddress FROM VatData WHERE VatNumber = 'IT00011122233'")))
             Assert.Equal(Today, CDate(Sql("SELECT VatDate FROM VatData WHERE VatNumber = 'DE000111222'")).Date)
             oForm.Close()

@@ -6,6 +6,19 @@ Namespace ComponentFactory.Krypton.Toolkit
     Public Class KryptonForm
         Inherits Form
         Public Property PaletteMode As PaletteMode
+
+        ''' <summary>
+        ''' As on Windows, hiding a modal form ends its ShowDialog and gives the other windows back: Mono left them
+        ''' disabled, so the hide ends the dialog through DialogResult (Cancel when the form set none).
+        ''' </summary>
+        Protected Overrides Sub SetVisibleCore(value As Boolean)
+            If Not value AndAlso Modal AndAlso Visible Then
+                If DialogResult = DialogResult.None Then DialogResult = DialogResult.Cancel
+                Return
+            End If
+            MyBase.SetVisibleCore(value)
+        End Sub
+
         ''' <summary>
         ''' As on Windows, a new border keeps the client size: Mono left out the caption of a tool window whose
         ''' ControlBox was already off, so it is switched on while the border changes.
