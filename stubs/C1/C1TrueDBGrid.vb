@@ -563,7 +563,11 @@ Namespace C1.Win.C1TrueDBGrid
 
         ''' <summary>One filter box over each shown column: a drop-down where the column has a filter button.</summary>
         Friend Sub LayoutFilter()
-            mFilterPanel.Visible = mFilterBar AndAlso Not AltGrid.Visible
+            If mFilterPanel.Visible <> (mFilterBar AndAlso Not AltGrid.Visible) Then
+                mFilterPanel.Visible = Not mFilterPanel.Visible
+                ' Docked again once the view's change is over: the rows move below (or up into) the bar.
+                If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf PerformLayout))
+            End If
             For Each box As Control In mFilterPanel.Controls.Cast(Of Control).ToList()
                 If Not Columns.Contains(DirectCast(box.Tag, C1DataColumn)) Then box.Dispose()
             Next
