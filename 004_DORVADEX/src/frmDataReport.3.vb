@@ -186,6 +186,7 @@ Partial Public Class frmDataReport
         lsExportFile = lsDrive & "\" & lsExportFile
       End If
       If lsFileExt.ToLower <> lsExportFormatFileExt.ToLower Then
+        lsExportFile = ExportFileExtensionReplace(lsExportFile, lsExportFormat)
         ShowMessage(AppMessageStyleEnum.WAIT_popup, ":#107#:Attenzione, l'estensione del file é stata sostituita perchè incoerente con il formato di esportazione.")
       ElseIf lsFileExt = "" Then
         '--- se il nome del file non ha estensione la aggiunge

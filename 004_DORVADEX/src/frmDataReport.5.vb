@@ -687,7 +687,7 @@ Partial Public Class frmDataReport
       '*** controllo gli altri caratteri di controllo ***
       For liFld As Integer = 1 To Len(lsResult)
         If (Asc(Mid(lsResult, liFld, 1)) < 32) Then
-          Mid(lsResult, liFld, 1) = lsResult
+          Mid(lsResult, liFld, 1) = " "
         End If
       Next liFld
       '*** verifica se ci sono delimitatori di stringa da convertire ***
