@@ -12,7 +12,7 @@ Public Class frmText
                 rtfText.ZoomFactor = CSng(IIf(rtfText.ZoomFactor < 1.5, rtfText.ZoomFactor + 0.1, 1))
 
             Case "save"
-                Dim lsFileName As String = DialogFileSave(Me, "#131#:Salva su file", "", "#133#:File RTF (*.rtf)|*.rtf|File di testo (*.txt)|*.txt|Tutti i file (*.*)|*.*", ".rtf", "")
+                Dim lsFileName As String = DialogFileSave(Me, ":#131#:Salva su file", "", ":#133#:File RTF (*.rtf)|*.rtf|File di testo (*.txt)|*.txt|Tutti i file (*.*)|*.*", ".rtf", "")
                 If Len(lsFileName) <> 0 Then
                     Me.Cursor = Cursors.WaitCursor
                     ' Only a .rtf extension keeps formatting; .txt or any other name is saved as
