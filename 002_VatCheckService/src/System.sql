@@ -69,3 +69,144 @@ Automatic exclusion: when a Member State''s service is unavailable, the later VA
 Retry on all responses: the request is repeated also for an unavailable server and a timeout.'),
   (1002, 'ITA', 'Richiedente', 'Indicando lo Stato e la Partita I.V.A. del richiedente, ogni verifica riceve dal servizio un codice identificativo della richiesta, che viene memorizzato con l''esito e prova la consultazione.'),
   (1002, 'ENG', 'Requester', 'With the requester''s State and VAT number, each check receives from the service an identifier of the request, which is stored with the result as proof of the consultation.');
+
+INSERT INTO AppTextMessage VALUES
+  (10, 'ENG', 'Ok'), (11, 'ENG', 'Cancel'), (12, 'ENG', 'Yes'), (13, 'ENG', 'No'), (14, 'ENG', 'Retry'),
+  (20, 'ENG', 'Information'), (21, 'ENG', 'Confirmation'), (22, 'ENG', 'Please wait ...'), (23, 'ENG', 'Processing ...'),
+  (50, 'ENG', 'You can buy the activation code on-line, paying by CREDIT CARD or through PAYPAL.  You will receive the code at the e-mail address you gave within a few minutes of the payment. If it has not arrived within 48 hours, write to {0}. To pay by BANK TRANSFER, please write to {0}.'),
+  (51, 'ENG', 'The software is activated. If you need technical support, want to suggest an improvement or report a fault, write to {0}'),
+  (116, 'ENG', 'Saved to file {0}.'), (131, 'ENG', 'Save to file'),
+  (133, 'ENG', 'RTF file (*.rtf)|*.rtf|Text file (*.txt)|*.txt|All files (*.*)|*.*'),
+  (1000, 'ENG', 'This is a demo version of the software|and it checks only three VAT numbers.||If you buy the activation key you will no longer have this limit.'),
+  (1001, 'ENG', 'The application will now close: start the program again for the changes to take effect.'),
+  (1002, 'ENG', 'Sorry, I cannot go on!'),
+  (1003, 'ENG', 'Restore the software settings, clearing all the configuration parameters.'),
+  (1010, 'ENG', 'File containing the VAT numbers'),
+  (1011, 'ENG', 'The list of VAT numbers is to be read from the database but no SQL query has been given. Set the parameters for the data access.'),
+  (1012, 'ENG', 'The list of VAT numbers is to be read from the database but no connection string has been given. Set the parameters for the data access.'),
+  (1020, 'ENG', 'Check the selected VAT number.'),
+  (1021, 'ENG', 'Check the {0} selected VAT numbers.'),
+  (1022, 'ENG', 'Check all the listed VAT numbers ({0})'),
+  (1023, 'ENG', 'There are no VAT numbers to check.'),
+  (1024, 'ENG', 'The internet connection does not seem to be active!||Check, activate or restore the internet connection before going on by clicking ''Ok'', otherwise cancel the operation.'),
+  (1025, 'ENG', 'Clearing previous results ...'),
+  (1026, 'ENG', 'Checking ...'),
+  (1027, 'ENG', 'Proxy authentication ...'),
+  (1028, 'ENG', 'Check stopped.'),
+  (1030, 'ENG', 'SERVICE UNAVAILABLE (retry {0})'),
+  (1031, 'ENG', 'The VIES web service is not available at the moment, there may be network problems: try again later.'),
+  (1032, 'ENG', '(check stopped, service unavailable:'),
+  (1033, 'ENG', 'The service of the Member State the VAT number belongs to is not available at the moment: try again later with the VAT numbers starting with {0}'),
+  (1034, 'ENG', 'SERVICE OF STATE {0} UNAVAILABLE (retry {1})'),
+  (1035, 'ENG', 'The service of the Member State ({0}) is not available at the moment.||Go on, excluding the VAT numbers starting with {0}?||(answering NO stops the check)'),
+  (1036, 'ENG', '(check stopped, service of a member state unavailable:'),
+  (1037, 'ENG', 'SERVER TIMEOUT (retry {0})'),
+  (1038, 'ENG', 'The VIES web service did not answer the request in time: it may be unavailable at the moment, or there may be network problems.'),
+  (1039, 'ENG', 'SERVER BUSY (retry {0})'),
+  (1040, 'ENG', 'The VIES web service reports that it is too busy to process the request: there may be too many connections or requests at the moment.'),
+  (1041, 'ENG', 'Member State code not valid, or VAT number missing.'),
+  (1042, 'ENG', 'ERR: check not done because of technical problems.'),
+  (1043, 'ENG', 'ERR: code {0} not in the table of member states.'),
+  (1044, 'ENG', 'Excluded from the check.'),
+  (1045, 'ENG', 'ERR: missing, cannot be checked.'),
+  (1050, 'ENG', 'Check of EU VAT numbers - printed on {0}'),
+  (1051, 'ENG', 'Clear the content of the check result columns.'),
+  (1052, 'ENG', 'Delete the whole content of the list'),
+  (1053, 'ENG', 'A problem occurred, go on importing the data?');
+
+-- AppTextForm: one row per form and language, as frmLocalizeForm saves it: items "name<5>text<5>tooltip<5>description<6>"
+INSERT INTO AppTextForm VALUES ('frmMain', 'ENG',
+  'frmmain' || char(5) || 'European VAT Check Service: validity check of EU VAT numbers' || char(5) || char(5) || char(6) ||
+  'autoexclude' || char(5) || 'Automatically exclude the VAT numbers of a State when the service of that State is not available' || char(5) || char(5) || char(6) ||
+  'cmdabout' || char(5) || 'Software info' || char(5) || 'About the software, activation key ...' || char(5) || char(6) ||
+  'cmdapply' || char(5) || 'Apply' || char(5) || 'Save settings' || char(5) || char(6) ||
+  'cmdcheck' || char(5) || 'Check' || char(5) || 'Check the validity of the listed VAT numbers' || char(5) || char(6) ||
+  'cmdconfig' || char(5) || 'Configure' || char(5) || 'Options for importing data from a file, a database ...' || char(5) || char(6) ||
+  'cmdhelp' || char(5) || 'Help' || char(5) || 'Instructions (on the web site) ...' || char(5) || char(6) ||
+  'cmdimport' || char(5) || 'Import data' || char(5) || 'Import a list of VAT numbers from a file or a database' || char(5) || char(6) ||
+  'cmdstopelab' || char(5) || 'Stop' || char(5) || char(5) || char(6) ||
+  'groupdata' || char(5) || 'Data' || char(5) || char(5) || char(6) ||
+  'groupoptions' || char(5) || 'Options' || char(5) || char(5) || char(6) ||
+  'grouprequester' || char(5) || 'Requester' || char(5) || char(5) || char(6) ||
+  'label1' || char(5) || 'ISO code legend' || char(5) || char(5) || char(6) ||
+  'labelhelp1' || char(5) || 'The check queries the web service provided by VIES - VAT Information Exchange System of the European Community. The internet connection must be active.' || char(5) || char(5) || char(6) ||
+  'labelhelp2' || char(5) || 'Enter one or more VAT numbers in the list and click "Check".' || char(13) || char(10) || char(13) || char(10) || 'The list can be imported from a file or a database. Click Configure to set the import parameters.' || char(5) || char(5) || char(6) ||
+  'lblbusy1' || char(5) || 'If the VIES server is busy, retry' || char(5) || char(5) || char(6) ||
+  'lblbusy2' || char(5) || 'times, after waiting' || char(5) || char(5) || char(6) ||
+  'lblbusy3' || char(5) || 'seconds' || char(5) || char(5) || char(6) ||
+  'lblrequestercountrycode' || char(5) || 'State' || char(5) || char(5) || char(6) ||
+  'lblrequestervatnumber' || char(5) || 'VAT number' || char(5) || char(5) || char(6) ||
+  'linkdisclaimer' || char(5) || 'VIES disclaimer' || char(5) || char(5) || char(6) ||
+  'retryonallresponse' || char(5) || 'Retry on all the responses received from the VIES server' || char(5) || char(5) || char(6) ||
+  'cmdmovefirst' || char(5) || char(5) || 'go to the first row' || char(5) || char(6) ||
+  'cmdmovelast' || char(5) || char(5) || 'go to the last row' || char(5) || char(6) ||
+  'lblrecord' || char(5) || char(5) || 'Row number' || char(5) || char(6) ||
+  'cmdrefresh' || char(5) || char(5) || 'Reload the data from the local database' || char(5) || char(6) ||
+  'cmdprint' || char(5) || 'Print' || char(5) || 'Print ...' || char(5) || char(6) ||
+  'cmdexport' || char(5) || 'Export to file' || char(5) || 'Export to file ...' || char(5) || char(6) ||
+  'cmdgridgroup' || char(5) || 'Group by result' || char(5) || char(5) || char(6) ||
+  'cmdclear' || char(5) || 'Clear results' || char(5) || 'Clear the content of the check result columns' || char(5) || char(6) ||
+  'cmddelete' || char(5) || 'Clear list' || char(5) || 'Delete the whole content of the list' || char(5) || char(6) ||
+  'cmdshrink' || char(5) || 'Compact database' || char(5) || 'Compact the VatCheckService database' || char(5) || char(6) ||
+  'menuform' || char(5) || 'File' || char(5) || char(5) || char(6) ||
+  'menuform1' || char(5) || 'International settings' || char(5) || char(5) || char(6) ||
+  'menuform11' || char(5) || 'Restore default settings' || char(5) || char(5) || char(6) ||
+  'tgdata.[caption]' || char(5) || 'Click a heading to sort, click the button beside a cell to zoom its text, click HERE for more options' || char(5) || char(5) || char(6) ||
+  'tgdata.vatnumber' || char(5) || 'VAT number' || char(5) || char(5) || char(6) ||
+  'tgdata.vatinfo' || char(5) || 'Info' || char(5) || char(5) || char(6) ||
+  'tgdata.vatdate' || char(5) || 'Checked on' || char(5) || char(5) || char(6) ||
+  'tgdata.vatchecked' || char(5) || 'Checked' || char(5) || char(5) || char(6) ||
+  'tgdata.vatok' || char(5) || 'Valid' || char(5) || char(5) || char(6) ||
+  'tgdata.vaterr' || char(5) || 'Error' || char(5) || char(5) || char(6) ||
+  'tgdata.vatvalue' || char(5) || 'Result' || char(5) || char(5) || char(6) ||
+  'tgdata.vatname' || char(5) || 'Name' || char(5) || char(5) || char(6) ||
+  'tgdata.vataddress' || char(5) || 'Address' || char(5) || char(5) || char(6) ||
+  'tgdata.vatrequestid' || char(5) || 'Request ID' || char(5) || char(5) || char(6));
+INSERT INTO AppTextForm VALUES ('frmConfig', 'ENG',
+  'frmconfig' || char(5) || 'Options and parameters for importing VAT numbers' || char(5) || char(5) || char(6) ||
+  'chkproxyntml' || char(5) || 'Use the default credentials (NTLM authentication)' || char(5) || char(5) || char(6) ||
+  'cmdclose' || char(5) || 'Ok' || char(5) || char(5) || char(6) ||
+  'cmdconnect' || char(5) || 'Edit/Test' || char(5) || char(5) || char(6) ||
+  'cmdproxytest' || char(5) || 'Test connection' || char(5) || char(5) || char(6) ||
+  'cmdsqlbuild' || char(5) || char(5) || 'Set the connection string in use from the SQL Server parameters' || char(5) || char(6) ||
+  'groupdatabase' || char(5) || 'Connection string, SQL query' || char(5) || char(5) || char(6) ||
+  'groupfile' || char(5) || 'File' || char(5) || char(5) || char(6) ||
+  'groupproxy' || char(5) || 'Proxy' || char(5) || char(5) || char(6) ||
+  'groupsqlserver' || char(5) || 'if Microsoft SQL Server ...' || char(5) || char(5) || char(6) ||
+  'label1' || char(5) || 'Proxy address' || char(5) || char(5) || char(6) ||
+  'label2' || char(5) || 'Port' || char(5) || char(5) || char(6) ||
+  'label3' || char(5) || 'Password' || char(5) || char(5) || char(6) ||
+  'label4' || char(5) || 'User ID' || char(5) || char(5) || char(6) ||
+  'label5' || char(5) || 'Domain' || char(5) || char(5) || char(6) ||
+  'label6' || char(5) || 'Server (server\instance)' || char(5) || char(5) || char(6) ||
+  'label7' || char(5) || 'Connection string in use' || char(5) || char(5) || char(6) ||
+  'label8' || char(5) || 'Predefined OLE DB connection strings' || char(5) || char(5) || char(6) ||
+  'label9' || char(5) || 'File name (if not given, it is asked when the list is made)' || char(5) || char(5) || char(6) ||
+  'label12' || char(5) || 'Password' || char(5) || char(5) || char(6) ||
+  'label13' || char(5) || 'User' || char(5) || char(5) || char(6) ||
+  'label14' || char(5) || 'Database' || char(5) || char(5) || char(6) ||
+  'optdatafromfile' || char(5) || 'Import from FILE' || char(5) || char(5) || char(6) ||
+  'optdatafromdatabase' || char(5) || 'Import from DATABASE' || char(5) || char(5) || char(6) ||
+  'optproxyuse0' || char(5) || 'Internet connection without proxy' || char(5) || char(5) || char(6) ||
+  'optproxyuse1' || char(5) || 'Use the following proxy server to access the internet' || char(5) || char(5) || char(6) ||
+  'tgdata_0.[caption]' || char(5) || 'SQL queries (after changing the data, move to another row to save it in the database)' || char(5) || char(5) || char(6) ||
+  'tgdata_0.itemid' || char(5) || 'ID' || char(5) || char(5) || char(6) ||
+  'tgdata_0.itemdes' || char(5) || 'Description' || char(5) || char(5) || char(6) ||
+  'tgdata_0.itemvalue' || char(5) || 'SQL query' || char(5) || char(5) || char(6) ||
+  'tgdata_0.iteminfo' || char(5) || 'Notes' || char(5) || char(5) || char(6) ||
+  'tgdata_1.[caption]' || char(5) || 'After changing the data, move to another row to save it in the database.' || char(5) || char(5) || char(6) ||
+  'tgdata_1.stateid' || char(5) || 'Code' || char(5) || char(5) || char(6) ||
+  'tgdata_1.stateinfo' || char(5) || 'State' || char(5) || char(5) || char(6) ||
+  'tgdata_1.language' || char(5) || 'Language' || char(5) || char(5) || char(6) ||
+  'navback.kryptonpage1' || char(5) || 'Data source' || char(5) || char(5) || char(6) ||
+  'navback.kryptonpage2' || char(5) || 'Member state codes' || char(5) || char(5) || char(6) ||
+  'navback.kryptonpage3' || char(5) || 'Proxy settings' || char(5) || char(5) || char(6));
+INSERT INTO AppTextForm VALUES ('frmAbout', 'ENG',
+  'frmabout' || char(5) || 'About ...' || char(5) || char(5) || char(6) ||
+  'cmdkeyreg' || char(5) || 'Register the code' || char(5) || char(5) || char(6) ||
+  'cmdok' || char(5) || 'Ok' || char(5) || char(5) || char(6) ||
+  'groupbox1' || char(5) || 'Software' || char(5) || char(5) || char(6) ||
+  'groupbox2' || char(5) || 'Installation code (CID)' || char(5) || char(5) || char(6) ||
+  'groupbox3' || char(5) || 'Activation code' || char(5) || char(5) || char(6) ||
+  'isdemo' || char(5) || 'DEMO VERSION' || char(13) || char(10) || 'with limitations' || char(5) || char(5) || char(6) ||
+  'linkbuyita' || char(5) || 'BUY THE ACTIVATION CODE (click HERE if Italian customer subject to VAT)' || char(5) || char(5) || char(6));
