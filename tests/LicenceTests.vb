@@ -87,7 +87,8 @@ Public Class LicenceTests
                                                End Sub, Answers.Click("cmdOk"))
         Assert.Equal("Codice di attivazione non valido", oAnswers.Texts(0))
         Assert.Contains("scrivere a info@vatsoft.example", lsMsg)
-        Assert.StartsWith("Informazioni", oAnswers.Texts(1))
+        ' the About, in English: the first start took the settings dialog's default language
+        Assert.StartsWith("About", oAnswers.Texts(1))
         Assert.Equal(AppIdentityStatusEnum.appIsDemo, AppIdentityInfo.eStatus)
         Assert.Equal(lsKey, IO.File.ReadAllText(KeyFile))
     End Sub

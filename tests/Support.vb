@@ -7,12 +7,10 @@ Friend Module Support
     Friend ReadOnly Folder As String = IO.Path.GetDirectoryName(GetType(VatCheckService.frmMain).Assembly.Location)
     Friend ReadOnly DatabaseFile As String = IO.Path.Combine(Folder, "System.vdb")
 
-    ''' <summary> Puts back the shipped System.vdb, removes the key file and User.vdb, clears shared values. </summary>
+    ''' <summary> Puts back the shipped System.vdb (a copy of the built one beside it), removes the key file and User.vdb, clears shared values. </summary>
     Friend Sub FreshStart(Optional ByVal psLanguage As String = "")
-        Dim sShipped As String = DatabaseFile & ".shipped"
-        If Not IO.File.Exists(sShipped) Then IO.File.Copy(DatabaseFile, sShipped)
         Mono.Data.Sqlite.SqliteConnection.ClearAllPools()
-        IO.File.Copy(sShipped, DatabaseFile, True)
+        IO.File.Copy(DatabaseFile & ".shipped", DatabaseFile, True)
         IO.File.Delete(IO.Path.Combine(Folder, "NetAppRun.sid"))
         IO.File.Delete(IO.Path.Combine(Folder, "User.vdb"))
         If psLanguage <> "" Then Sql("UPDATE AppInfo SET ItemValue = '" & psLanguage & "' WHERE ItemID = 'Language'")

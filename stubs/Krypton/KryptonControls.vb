@@ -36,18 +36,6 @@ Namespace ComponentFactory.Krypton.Toolkit
                 ControlBox = bControlBox
             End Set
         End Property
-
-        ''' <summary>
-        ''' As on Windows, hiding a modal form ends its ShowDialog with the other windows enabled again: Mono
-        ''' re-enables them only when the dialog ends by its DialogResult, so hiding sets Cancel.
-        ''' </summary>
-        Protected Overrides Sub SetVisibleCore(value As Boolean)
-            If Not value AndAlso Modal AndAlso DialogResult = DialogResult.None Then
-                DialogResult = DialogResult.Cancel
-            Else
-                MyBase.SetVisibleCore(value)
-            End If
-        End Sub
     End Class
 
     ''' <summary>A panel; StateCommon.Color1 and StateCommon.Image become its back colour and image.</summary>
