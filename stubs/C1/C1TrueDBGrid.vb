@@ -194,6 +194,8 @@ Namespace C1.Win.C1TrueDBGrid
                 Return Grid.RowTemplate.Height
             End Get
             Set(value As Integer)
+                ' Mono's cells draw no text in a row lower than the font's line and 5 pixels.
+                value = Math.Max(value, Font.Height + 5)
                 Grid.RowTemplate.Height = value
                 For Each r As DataGridViewRow In Grid.Rows
                     r.Height = value
