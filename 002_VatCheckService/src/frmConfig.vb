@@ -315,7 +315,7 @@ Public Class frmConfig
             AppInfo.sProxyPassword = txtProxyPassword.Text.Trim()
             AppInfo.sProxyDomain = txtProxyDomain.Text.Trim()
             '
-            If AppInfo.iProxyUse = 3 Then
+            If AppInfo.iProxyUse = 1 Then
                 bWriteExec = (Len(AppInfo.sProxyURL) > 0) _
                     And (Len(AppInfo.sProxyPort) > 0) _
                     And (Len(AppInfo.sProxyUserID) > 0)
