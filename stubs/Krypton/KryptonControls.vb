@@ -36,17 +36,6 @@ Namespace ComponentFactory.Krypton.Toolkit
                 ControlBox = bControlBox
             End Set
         End Property
-        ''' <summary>
-        ''' As on Windows, hiding a form shown by ShowDialog ends the dialog (Cancel): Mono ended it but left a
-        ''' dialog it was opened from disabled.
-        ''' </summary>
-        Protected Overrides Sub SetVisibleCore(value As Boolean)
-            If Not value AndAlso Modal AndAlso DialogResult = DialogResult.None Then
-                DialogResult = DialogResult.Cancel
-            Else
-                MyBase.SetVisibleCore(value)
-            End If
-        End Sub
     End Class
 
     ''' <summary>A panel; StateCommon.Color1 and StateCommon.Image become its back colour and image.</summary>
