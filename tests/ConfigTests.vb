@@ -1,35 +1,14 @@
-Imports VatCheckService
-
 ''' <summary> The configuration dialog (frmConfig), the connection string editor and the text editor. </summary>
 Public Class ConfigTests
 
-    ''' <summary> The main form as the program starts it (the demo About window answered). </summary>
-    Private Shared Function Main() As frmMain
-        Using oAnswers As New Answers(Answers.Click("cmdOk"))
-            Return OpenMain(oAnswers)
-        End Using
-    End Function
-
     ''' <summary> The main form, with frmConfig shown beside it. </summary>
     Private Shared Function OpenConfig(ByRef poMain As frmMain) As frmConfig
-        poMain = Main()
+        poMain = StartMain()
         Dim oConfig As New frmConfig
         oConfig.Show()
         Pump(Function() oConfig.Visible)
         Return oConfig
     End Function
-
-    Private Shared Function Grid(ByVal poGrid As Control) As DataGridView
-        Return Answers.AllControls(poGrid).OfType(Of DataGridView)().First()
-    End Function
-
-    ''' <summary> Types a value into a cell as the user does, and leaves the cell. </summary>
-    Private Shared Sub Edit(ByVal poGrid As DataGridView, ByVal piCol As Integer, ByVal piRow As Integer, ByVal psText As String)
-        poGrid.CurrentCell = poGrid(piCol, piRow)
-        poGrid.BeginEdit(False)
-        poGrid.EditingControl.Text = psText
-        poGrid.EndEdit()
-    End Sub
 
     ''' <summary> Clicks the button at the right edge of the current cell. </summary>
     Private Shared Sub CellButton(ByVal poGrid As DataGridView)
@@ -45,7 +24,7 @@ Public Class ConfigTests
     <Fact>
     Public Sub DataSourceIsSavedAndFollowedByTheMainWindow()
         FreshStart("ITA")
-        Dim oMain As frmMain = Main()
+        Dim oMain As frmMain = StartMain()
         Dim aSeen As New List(Of String)
         Using oAnswers As New Answers(Answers.Click("cmdClose", Sub(f) CType(f, frmConfig).optDataFromDatabase.Checked = True))
             CallPrivate(oMain, "cmdConfig_Click", oMain, EventArgs.Empty)
@@ -108,10 +87,10 @@ Public Class ConfigTests
         FreshStart("ITA")
         Dim aRows As String() = Nothing
         Using oAnswers As New Answers(Sub(f)
-                                          Dim oGrid As DataGridView = Grid(f.Controls.Find("tgData", True)(0))
+                                          Dim oGrid As DataGridView = InnerGrid(f.Controls.Find("tgData", True)(0))
                                           aRows = Enumerable.Range(0, oGrid.RowCount - 1).Select(Function(r) CStr(oGrid(0, r).Value & "|" & oGrid(1, r).Value)).ToArray()
-                                          Edit(oGrid, 1, 1, "D:\new.mdb")
-                                          Edit(oGrid, 0, 2, " ")
+                                          TypeInCell(oGrid, 1, 1, "D:\new.mdb")
+                                          TypeInCell(oGrid, 0, 2, " ")
                                           CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
                                       End Sub, Answers.Click("cmdUndo"))
             Assert.Equal("Provider=Jet;Data Source=D:\new.mdb;", DORVADEX.NetAppOLEDB.OleDbConnectionString("Access", "Provider=Jet;;Data Source=C:\a.mdb;Mode=Read;", "info"))
@@ -123,7 +102,7 @@ Public Class ConfigTests
     <Fact>
     Public Sub PredefinedAndCurrentConnectionsOpenTheEditor()
         FreshStart("ITA")
-        Dim oMain As frmMain = Main()
+        Dim oMain As frmMain = StartMain()
         Dim aSeen As New List(Of String)
         ' the dialog's own steps run once its window is up, as the user's clicks would
         Dim oSteps As Action(Of frmConfig) = Sub(oConfig)
@@ -138,11 +117,11 @@ Public Class ConfigTests
                                                  oConfig.Enabled = True ' a dialog left disabled fails the test, not hangs it
                                                  oConfig.cmdClose.PerformClick()
                                              End Sub
-        Using oAnswers As New Answers(Sub(f) f.BeginInvoke(Sub() oSteps(f)),
+        Using oAnswers As New Answers(Answers.Later(Sub(f) oSteps(f)),
                                       Answers.Press(DialogResult.OK),
                                       Answers.Click("cmdOk", Sub(f) aSeen.Add(f.Controls.Find("txtInfo", True)(0).Text)),
                                       Answers.Click("cmdUndo"),
-                                      Answers.Click("cmdOk", Sub(f) Edit(Grid(f.Controls.Find("tgData", True)(0)), 1, 1, "/data/a.mdb")))
+                                      Answers.Click("cmdOk", Sub(f) TypeInCell(InnerGrid(f.Controls.Find("tgData", True)(0)), 1, 1, "/data/a.mdb")))
             CallPrivate(oMain, "cmdConfig_Click", oMain, EventArgs.Empty)
             Assert.Contains("La stringa di connessione è assente", oAnswers.Texts(1))
             Assert.StartsWith("Stringa di connessione in uso", oAnswers.Texts(4))
@@ -160,8 +139,8 @@ Public Class ConfigTests
         Sql("INSERT INTO AppQuery VALUES (7, 'Old', 'Select 1', '')")
         Dim oMain As frmMain = Nothing
         Dim oConfig As frmConfig = OpenConfig(oMain)
-        Dim oGrid As DataGridView = Grid(oConfig.tgData_0)
-        Edit(oGrid, 1, 2, "Suppliers")
+        Dim oGrid As DataGridView = InnerGrid(oConfig.tgData_0)
+        TypeInCell(oGrid, 1, 2, "Suppliers")
         Assert.Equal(8, CInt(oConfig.tgData_0.Columns("ItemID").Value))
         Using oAnswers As New Answers(Editor("Select Vat From Suppliers", "cmdOk"), Editor("lost", "cmdUndo"))
             oGrid.CurrentCell = oGrid(2, 2)
@@ -183,11 +162,11 @@ Public Class ConfigTests
         Dim oMain As frmMain = Nothing
         Dim oConfig As frmConfig = OpenConfig(oMain)
         oConfig.navBack.SelectedIndex = 1
-        Dim oGrid As DataGridView = Grid(oConfig.tgData_1)
-        Edit(oGrid, 1, 8, "Grecia (EL)")
-        Edit(oGrid, 0, 28, "GB")
+        Dim oGrid As DataGridView = InnerGrid(oConfig.tgData_1)
+        TypeInCell(oGrid, 1, 8, "Grecia (EL)")
+        TypeInCell(oGrid, 0, 28, "GB")
         Assert.Equal("ITA", oConfig.tgData_1.Columns("Language").Text)
-        Edit(oGrid, 1, 28, "Regno Unito")
+        TypeInCell(oGrid, 1, 28, "Regno Unito")
         oGrid.CurrentCell = oGrid(1, 0)
         Pump(Function() CInt(Sql("SELECT COUNT(*) FROM VatStates WHERE StateID = 'GB'")) = 1)
         Assert.Equal("Regno Unito|ITA", Sql("SELECT StateInfo || '|' || Language FROM VatStates WHERE StateID = 'GB'"))

@@ -1,21 +1,9 @@
 ''' <summary> Languages and texts: international settings, reset, English UI, translation editor, help texts, messages. </summary>
 Public Class LanguageTests
 
-    ''' <summary> Starts the main form, answering the About dialog of demo mode. </summary>
-    Private Shared Function StartMain() As VatCheckService.frmMain
-        Using oAnswers As New Answers(Answers.Click("cmdOk"))
-            Return OpenMain(oAnswers)
-        End Using
-    End Function
-
     Private Shared Sub ClickMenu(ByVal poForm As VatCheckService.frmMain, ByVal poItem As ToolStripItem)
         CallPrivate(poForm, "menuForm_DropDownItemClicked", poForm.menuForm, New ToolStripItemClickedEventArgs(poItem))
     End Sub
-
-    ''' <summary> Runs a step once the answered window's own loop is running, so the windows it opens get answered too. </summary>
-    Private Shared Function Later(ByVal pStep As Action(Of Form)) As Action(Of Form)
-        Return Sub(oForm) oForm.BeginInvoke(Sub() pStep(oForm))
-    End Function
 
     ''' <summary> The program's Application.Exit leaves a quit message, which ends the program's process; a throwaway
     ''' message loop takes it here, so the next start's windows run their own loops. </summary>
@@ -148,7 +136,7 @@ Public Class LanguageTests
         Dim oForm As VatCheckService.frmMain = StartMain()
         Dim sEditorRow As String = ""
         Using oAnswers As New Answers(
-            Later(Sub(oDlg)
+            Answers.Later(Sub(oDlg)
                       Dim oEditor As frmLocalizeForm = oDlg
                       sEditorRow = String.Join("|", oEditor.LanguageID.Items.Cast(Of String)) & "|" & String.Join("|", From i In Enumerable.Range(0, oEditor.tgData.RowCount)
                                                                                                                          Where oEditor.tgData.Columns("ItemID").CellText(i) = "cmdcheck"
@@ -197,7 +185,7 @@ Public Class LanguageTests
         Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "disclaimer-" & Guid.NewGuid().ToString("N"))
         Dim sShown As String = "", sZoom As Single
         Using oAnswers As New Answers(
-            Later(Sub(oDlg)
+            Answers.Later(Sub(oDlg)
                       Dim oText As frmText = oDlg
                       sShown = oText.rtfText.Text
                       For Each sTag As String In {"font", "save", "save"}

@@ -20,7 +20,7 @@ Public Class LibraryTests
         FreshStart()
         Dim lbOkWhileDifferent As Boolean = True
         Dim lsNew As String = "unchanged"
-        Using oAnswers As New Answers(Sub(f) f.BeginInvoke(Sub()
+        Using oAnswers As New Answers(Answers.Later(Sub(f)
                                                                Dim o As frmAppPasswordChange = f
                                                                o.txtPassword.Text = "wrong"
                                                                o.txtPassword1.Text = "new1"

@@ -55,7 +55,7 @@ Public Class LicenceTests
         FreshStart()
         Dim lbOpen As Boolean
         ' posted, so that the answers' timer is free to answer the messages these clicks open
-        Dim oKeys As Action(Of Form) = Sub(f) f.BeginInvoke(Sub()
+        Dim oKeys As Action(Of Form) = Answers.Later(Sub(f)
                                                                 Dim oAbout As frmAbout = f
                                                                 oAbout.AppKEY.Text = ""
                                                                 oAbout.cmdKeyReg.PerformClick()

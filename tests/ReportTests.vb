@@ -16,7 +16,7 @@ Public Class ReportTests
 
     ''' <summary> Runs the steps on a dialog from its own message loop, so the windows they open are answered in turn. </summary>
     Private Function Script(ByVal pSteps As Action(Of Form)) As Action(Of Form)
-        Return Sub(oForm) oForm.BeginInvoke(Sub()
+        Return Answers.Later(Sub(oForm)
                                                 Try
                                                     pSteps(oForm)
                                                 Catch ex As Exception

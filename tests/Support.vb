@@ -45,6 +45,26 @@ Friend Module Support
         Return oForm
     End Function
 
+    ''' <summary> Starts the main form (see OpenMain), answering the About dialog of demo mode. </summary>
+    Friend Function StartMain() As VatCheckService.frmMain
+        Using oAnswers As New Answers(Answers.Click("cmdOk"))
+            Return OpenMain(oAnswers)
+        End Using
+    End Function
+
+    ''' <summary> The DataGridView inside a grid of the program. </summary>
+    Friend Function InnerGrid(ByVal poGrid As Control) As DataGridView
+        Return Answers.AllControls(poGrid).OfType(Of DataGridView)().First()
+    End Function
+
+    ''' <summary> Types a value into a cell as the user does, and leaves the editor. </summary>
+    Friend Sub TypeInCell(ByVal poGrid As DataGridView, ByVal piCol As Integer, ByVal piRow As Integer, ByVal psText As String)
+        poGrid.CurrentCell = poGrid(piCol, piRow)
+        poGrid.BeginEdit(False)
+        poGrid.EditingControl.Text = psText
+        poGrid.EndEdit()
+    End Sub
+
     ''' <summary> Clicks a tool strip or menu item as the mouse does: its strip raises ItemClicked. </summary>
     Friend Sub ClickItem(ByVal poItem As ToolStripItem)
         CallPrivate(poItem.Owner, "OnItemClicked", New ToolStripItemClickedEventArgs(poItem))
@@ -134,6 +154,11 @@ Friend Class Answers
                    Next
                    oForm.DialogResult = peResult
                End Sub
+    End Function
+
+    ''' <summary> Runs a step posted on the answered window's own loop, so the windows it opens get answered too. </summary>
+    Friend Shared Function Later(ByVal pStep As Action(Of Form)) As Action(Of Form)
+        Return Sub(oForm) oForm.BeginInvoke(Sub() pStep(oForm))
     End Function
 
     ''' <summary> Clicks the named button of a dialog, after an optional preparation. </summary>

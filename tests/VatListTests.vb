@@ -14,10 +14,6 @@ Public Class VatListTests
         Return OpenMain(poAnswers)
     End Function
 
-    Private Shared Function InnerGrid(ByVal poForm As VatCheckService.frmMain) As DataGridView
-        Return Answers.AllControls(poForm.tgData).OfType(Of DataGridView)().First()
-    End Function
-
     <Fact>
     Public Sub ImportFromFileReplacesTheList()
         Dim sFile As String = IO.Path.Combine(Folder, "five.txt")
@@ -45,17 +41,11 @@ Public Class VatListTests
     Public Sub GridEditsReachTheDatabase()
         Using oAnswers As New Answers(Answers.Click("cmdOk"), Answers.Press(DialogResult.Yes), Answers.Click("cmdOk"))
             Dim oForm As VatCheckService.frmMain = MainWith(oAnswers, "IT001", "IT002", "IT003", "IT004")
-            Dim oGrid As DataGridView = InnerGrid(oForm)
+            Dim oGrid As DataGridView = InnerGrid(oForm.tgData)
             ' a new row typed in the add-new line starts with the three flags at 0
-            oGrid.CurrentCell = oGrid(0, 4)
-            oGrid.BeginEdit(True)
-            oGrid.EditingControl.Text = "DE999"
-            oGrid.EndEdit()
+            TypeInCell(oGrid, 0, 4, "DE999")
             ' a changed cell
-            oGrid.CurrentCell = oGrid(1, 0)
-            oGrid.BeginEdit(True)
-            oGrid.EditingControl.Text = "nuova nota"
-            oGrid.EndEdit()
+            TypeInCell(oGrid, 1, 0, "nuova nota")
             oGrid.CurrentCell = oGrid(0, 1)
             Pump(Function() CLng(Sql("SELECT count(*) FROM VatData WHERE VatInfo = 'nuova nota'")) = 1)
             Assert.Equal("0 0 0", Sql("SELECT VatChecked || ' ' || VatOk || ' ' || VatErr FROM VatData WHERE VatNumber = 'DE999'"))
@@ -94,7 +84,7 @@ Public Class VatListTests
             ' row colours from FetchRowStyle, as painted
             Dim oColours As New Dictionary(Of Integer, String)
             AddHandler oGrid.FetchRowStyle, Sub(s, e) oColours(e.Row) = e.CellStyle.ForeColor.Name & If(e.CellStyle.Font.Bold, " bold", "")
-            InnerGrid(oForm).DrawToBitmap(New Bitmap(800, 300), New Rectangle(0, 0, 800, 300))
+            InnerGrid(oForm.tgData).DrawToBitmap(New Bitmap(800, 300), New Rectangle(0, 0, 800, 300))
             Assert.Equal({"DarkGreen", "Red bold", "DarkOrange bold", "Black"}, {oColours(0), oColours(1), oColours(2), oColours(3)})
             ' the record label follows the current row
             oGrid.Bookmark = 2
@@ -133,7 +123,7 @@ Public Class VatListTests
             ClickItem(oForm.tgmenu_ColsOpenAll)
             Assert.True(oGrid.FocusedSplit.DisplayColumns(0).Visible)
             ' the cell button shows the cell's text in the text window
-            Dim oInner As DataGridView = InnerGrid(oForm)
+            Dim oInner As DataGridView = InnerGrid(oForm.tgData)
             oInner.CurrentCell = oInner(1, 3)
             CallPrivate(oInner, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(1, 3, oInner.Columns(1).Width - 3, 5, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
             Assert.StartsWith("Testo", oAnswers.Texts(1))
