@@ -88,13 +88,13 @@ Public Class ConfigTests
         Dim aRows As String() = Nothing
         Using oAnswers As New Answers(Sub(f)
                                           Dim oGrid As DataGridView = InnerGrid(f.Controls.Find("tgData", True)(0))
-                                          aRows = Enumerable.Range(0, oGrid.RowCount - 1).Select(Function(r) CStr(oGrid(0, r).Value & "|" & oGrid(1, r).Value)).ToArray()
+                                          aRows = {oGrid.Columns(0).HeaderText & "|" & oGrid.Columns(1).HeaderText}.Concat(Enumerable.Range(0, oGrid.RowCount - 1).Select(Function(r) CStr(oGrid(0, r).Value & "|" & oGrid(1, r).Value))).ToArray()
                                           TypeInCell(oGrid, 1, 1, "D:\new.mdb")
                                           TypeInCell(oGrid, 0, 2, " ")
                                           CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
                                       End Sub, Answers.Click("cmdUndo"))
             Assert.Equal("Provider=Jet;Data Source=D:\new.mdb;", DORVADEX.NetAppOLEDB.OleDbConnectionString("Access", "Provider=Jet;;Data Source=C:\a.mdb;Mode=Read;", "info"))
-            Assert.Equal({"Provider|Jet", "Data Source|C:\a.mdb", "Mode|Read"}, aRows)
+            Assert.Equal({"Parametro|Valore", "Provider|Jet", "Data Source|C:\a.mdb", "Mode|Read"}, aRows)
             Assert.Equal("{UNDO}", DORVADEX.NetAppOLEDB.OleDbConnectionString("Access", "A=1;", ""))
         End Using
     End Sub
@@ -140,6 +140,7 @@ Public Class ConfigTests
         Dim oMain As frmMain = Nothing
         Dim oConfig As frmConfig = OpenConfig(oMain)
         Dim oGrid As DataGridView = InnerGrid(oConfig.tgData_0)
+        Assert.Equal({"ID", "Descrizione", "Query SQL", "Note"}, oGrid.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
         TypeInCell(oGrid, 1, 2, "Suppliers")
         Assert.Equal(8, CInt(oConfig.tgData_0.Columns("ItemID").Value))
         Using oAnswers As New Answers(Editor("Select Vat From Suppliers", "cmdOk"), Editor("lost", "cmdUndo"))
@@ -163,6 +164,7 @@ Public Class ConfigTests
         Dim oConfig As frmConfig = OpenConfig(oMain)
         oConfig.navBack.SelectedIndex = 1
         Dim oGrid As DataGridView = InnerGrid(oConfig.tgData_1)
+        Assert.Equal({"Codice", "Stato", "Lingua"}, oGrid.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
         TypeInCell(oGrid, 1, 8, "Grecia (EL)")
         TypeInCell(oGrid, 0, 28, "GB")
         Assert.Equal("ITA", oConfig.tgData_1.Columns("Language").Text)

@@ -114,6 +114,35 @@ Public Class LanguageTests
             Assert.StartsWith("Options and parameters for importing VAT numbers", oAnswers.Texts(0))
         End Using
         Assert.Equal({"Member state codes", "State", "File"}, aConfig)
+        ' the grid's header menu, and an English row for every message the code marks
+        Assert.Equal("Clear filter", oForm.tgmenu_ClearFilterbar.Text)
+        Dim aMarkers As String() = (From d In IO.Directory.GetDirectories(IO.Path.Combine(Folder, "..", "..", "..", ".."), "00*")
+                                    From f In IO.Directory.GetFiles(d, "*.vb", IO.SearchOption.AllDirectories)
+                                    From m In Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(f), ":#\d+#:").Cast(Of Text.RegularExpressions.Match)
+                                    Select m.Value).Distinct().ToArray()
+        Assert.True(aMarkers.Length > 90)
+        Assert.Empty(aMarkers.Where(Function(m) LocalizeMessage(m & "?") = "?"))
+        ' the report dialog, its preview and page footer, the connection string editor's columns, the password dialog
+        Dim aDialogs As New List(Of String)
+        Using oAnswers As New Answers(Answers.Later(Sub(f)
+                                                       Dim oReport As frmDataReport = f
+                                                       aDialogs.AddRange({oReport.cmdPreview.Text, oReport.navBack.Pages(1).Text})
+                                                       oReport.cmdPreview.PerformClick()
+                                                       oReport.cmdUndo1.PerformClick()
+                                                   End Sub),
+                                      Sub(p)
+                                          Dim oDoc = DirectCast(Answers.AllControls(p).OfType(Of C1.Win.C1Preview.C1PrintPreviewControl)().First().Document, C1.C1Preview.C1PrintDocument)
+                                          aDialogs.AddRange({p.Text, DirectCast(oDoc.PageLayouts.Default.PageFooter, C1.C1Preview.RenderText).Text.Split(" "c)(0)})
+                                          p.Close()
+                                      End Sub,
+                                      Answers.Click("cmdUndo", Sub(f) aDialogs.AddRange(InnerGrid(f.Controls.Find("tgData", True)(0)).Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))),
+                                      Answers.Click("cmdUndo", Sub(f) aDialogs.Add(CType(f, frmAppPasswordChange).KryptonLabel1.Text)))
+            ClickItem(oForm.cmdPrint)
+            Pump(Function() oAnswers.Pending = 2)
+            NetAppOLEDB.OleDbConnectionString("Access", "A=1;", "")
+            Call New frmAppPasswordChange().Go("Password", "", "")
+        End Using
+        Assert.Equal({"Preview", "Export to file", "Report preview", "Page", "Parameter", "Value", "Current password"}, aDialogs)
         oForm.Close()
     End Sub
 

@@ -23,8 +23,9 @@ Public Class LibraryTests
         Using oAnswers As New Answers(Answers.Later(Sub(f)
                                                                Dim o As frmAppPasswordChange = f
                                                                o.txtPassword.Text = "wrong"
-                                                               o.txtPassword1.Text = "new1"
+                                                               o.txtPassword1.Text = "new2"
                                                                o.txtPassword2.Text = "new2"
+                                                               o.txtPassword1.Text = "new1"
                                                                lbOkWhileDifferent = o.cmdOk.Enabled
                                                                o.txtPassword2.Text = "new1"
                                                                o.cmdOk.PerformClick()

@@ -41,7 +41,7 @@ Public Class LicenceTests
             oForm.Close()
         End Using
         Assert.Equal("VatCheckService", oAbout.AppName.Text)
-        Assert.Equal(AppIdentityInfo.sAppRelease, oAbout.AppRelease.Text)
+        Assert.Equal("3.4.1", oAbout.AppRelease.Text)
         Assert.Equal(AppIdentityCID(AppGUID), oAbout.AppCID.Text)
         Assert.Equal("*0", oAbout.AppServerID.Text)
         Assert.Equal("www.vatsoft.example", oAbout.linkWWW.Text)
@@ -66,8 +66,8 @@ Public Class LicenceTests
                                                                 oAbout.cmdOk.PerformClick()
                                                             End Sub)
         Dim oAnswers As Answers = Start(True, oKeys, Answers.Press(DialogResult.OK), Answers.Press(DialogResult.OK))
-        Assert.Contains("Digitare nella casella il codice di attivazione ricevuto.", oAnswers.Texts(2))
-        Assert.Contains("Il codice di attivazione non è valido.", oAnswers.Texts(3))
+        Assert.Contains("Type the activation code you received in the box.", oAnswers.Texts(2))
+        Assert.Contains("The activation code is not valid.", oAnswers.Texts(3))
         Assert.Equal(4, oAnswers.Texts.Count)
         Assert.True(lbOpen)
         Assert.Equal(AppIdentityStatusEnum.appIsDemo, AppIdentityInfo.eStatus)
@@ -85,8 +85,8 @@ Public Class LicenceTests
                                                    lsMsg = CType(f, frmHacker).txtMsg.Text
                                                    f.Close()
                                                End Sub, Answers.Click("cmdOk"))
-        Assert.Equal("Codice di attivazione non valido", oAnswers.Texts(0))
-        Assert.Contains("scrivere a info@vatsoft.example", lsMsg)
+        Assert.Equal("Activation code not valid", oAnswers.Texts(0))
+        Assert.Contains("write to info@vatsoft.example describing", lsMsg)
         ' the About, in English: the first start took the settings dialog's default language
         Assert.StartsWith("About", oAnswers.Texts(1))
         Assert.Equal(AppIdentityStatusEnum.appIsDemo, AppIdentityInfo.eStatus)

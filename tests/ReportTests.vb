@@ -196,7 +196,7 @@ Public Class ReportTests
             Dim ss As Xml.Linq.XNamespace = "urn:schemas-microsoft-com:office:spreadsheet"
             Dim oRows = Xml.Linq.XDocument.Load(sXls).Descendants(ss + "Row").ToList()
             Assert.Equal(4, oRows.Count)
-            Assert.Equal("BoldColumn String VatNumber", String.Join(" ", oRows(0).Elements().First().Attribute(ss + "StyleID").Value, oRows(0).Descendants(ss + "Data").First().Attribute(ss + "Type").Value, oRows(0).Descendants(ss + "Data").First().Value))
+            Assert.Equal("BoldColumn String Partita I.V.A.", String.Join(" ", oRows(0).Elements().First().Attribute(ss + "StyleID").Value, oRows(0).Descendants(ss + "Data").First().Attribute(ss + "Type").Value, oRows(0).Descendants(ss + "Data").First().Value))
             Assert.Equal({"String DE000111222", "String Kunde Berlin", "DateTime 2026-03-05T09:07:03.000", "Number 1"},
                          oRows(1).Descendants(ss + "Data").Take(4).Select(Function(d) d.Attribute(ss + "Type").Value & " " & d.Value).ToArray())
             Assert.Equal("String IT00011122233", oRows(3).Descendants(ss + "Data").Select(Function(d) d.Attribute(ss + "Type").Value & " " & d.Value).First())

@@ -142,7 +142,7 @@ Public Class VatCheckTests
             oForm.RetryOnAllResponse.Checked = False
             oFaults.Fault = "TIMEOUT"
             Check(oForm, oAnswers, {0}, Answers.Press(DialogResult.No))
-            Assert.StartsWith("001 ERR: verifica non eseguita per problemi tecnici.", Result("DE000111222"))
+            Assert.Matches("^001 ERR: verifica non eseguita per problemi tecnici\. \(.+\)  $", Result("DE000111222"))
             ' server busy: retried even without "all responses", then asked
             oFaults.Fault = "SERVER_BUSY"
             Check(oForm, oAnswers, {0}, Answers.Press(DialogResult.No))

@@ -73,10 +73,46 @@ Retry on all responses: the request is repeated also for an unavailable server a
 INSERT INTO AppTextMessage VALUES
   (10, 'ENG', 'Ok'), (11, 'ENG', 'Cancel'), (12, 'ENG', 'Yes'), (13, 'ENG', 'No'), (14, 'ENG', 'Retry'),
   (20, 'ENG', 'Information'), (21, 'ENG', 'Confirmation'), (22, 'ENG', 'Please wait ...'), (23, 'ENG', 'Processing ...'),
+  (30, 'ENG', 'Active:'), (31, 'ENG', 'Default:'), (32, 'ENG', 'Colours:'), (33, 'ENG', 'Duplex:'),
   (50, 'ENG', 'You can buy the activation code on-line, paying by CREDIT CARD or through PAYPAL.  You will receive the code at the e-mail address you gave within a few minutes of the payment. If it has not arrived within 48 hours, write to {0}. To pay by BANK TRANSFER, please write to {0}.'),
   (51, 'ENG', 'The software is activated. If you need technical support, want to suggest an improvement or report a fault, write to {0}'),
-  (116, 'ENG', 'Saved to file {0}.'), (131, 'ENG', 'Save to file'),
+  (54, 'ENG', 'Activation code not valid'),
+  (55, 'ENG', 'The integrity check of the system files|or of the activation code has failed!||If the installation has been copied to a computer other|than the one the activation code was issued for,|or a system file has been edited by hand,|a new activation code must be requested.||In rare cases the integrity check may fail|after changes to the hardware configuration.|If you think this may be the cause,|write to {0} describing the problem in detail.'),
+  (61, 'ENG', 'The current password is not valid: to change the password you must know the previous one.'),
+  (100, 'ENG', 'Access to the file failed'),
+  (101, 'ENG', 'Compacting the database {0} (current size: {1} KB). Wait for the message that compacting has ended before doing anything else.'),
+  (102, 'ENG', '... compacting ...'),
+  (103, 'ENG', 'The database has been compacted.||Previous size: {0} KB|Current size: {1} KB'),
+  (104, 'ENG', '... writing the file ...'), (105, 'ENG', '... processing ...'), (106, 'ENG', '... {0}% done ...'),
+  (107, 'ENG', 'Warning, the file extension has been replaced because it did not fit the export format.'),
+  (108, 'ENG', 'The file already exists, overwrite it?'),
+  (109, 'ENG', '... creating the folder to write the file ...'),
+  (110, 'ENG', 'The name of the file to export the report to is missing.'),
+  (111, 'ENG', 'Export to the file {0} finished.'),
+  (112, 'ENG', 'There are no data to export.'),
+  (113, 'ENG', 'Select one or more rows with the row selector.'),
+  (114, 'ENG', 'Export to {0} file {1} finished.||Records exported: {2}'),
+  (115, 'ENG', 'The format specification of the CSV file is missing.'),
+  (116, 'ENG', 'Saved to file {0}.'),
+  (117, 'ENG', 'Exporting data to {0} file ...'), (118, 'ENG', 'Exporting record {0}'), (119, 'ENG', 'Page'),
+  (120, 'ENG', 'Delete the {0} selected rows?'),
+  (131, 'ENG', 'Save to file'), (132, 'ENG', 'All files (*.*)|*.*'),
   (133, 'ENG', 'RTF file (*.rtf)|*.rtf|Text file (*.txt)|*.txt|All files (*.*)|*.*'),
+  (134, 'ENG', '{0} file'), (135, 'ENG', '{0} file (*.{1})|*.{1}|All files (*.*)|*.*'),
+  (136, 'ENG', 'File to save the report to'), (137, 'ENG', 'Cannot find the file ''{0}'''),
+  (138, 'ENG', 'Operation in progress ...'), (139, 'ENG', 'Operation stopped.'),
+  (200, 'ENG', 'The activation code has been registered, thank you.'),
+  (201, 'ENG', 'The activation code is not valid. Check that you typed the code exactly as you received it, separators included.'),
+  (202, 'ENG', 'Type the activation code you received in the box.'),
+  (203, 'ENG', 'Cannot register the activation code without the installation code (CID)'),
+  (204, 'ENG', 'Cannot write a file the program needs to run: check that the installation folder is not write-protected.'),
+  (300, 'ENG', 'Connection succeeded.'),
+  (301, 'ENG', 'The connection string is missing: choose one of the predefined strings.'),
+  (302, 'ENG', 'Enter the data needed to access the proxy server, or choose another way of authenticating for internet access.'),
+  (303, 'ENG', 'OK: the query ran successfully.'),
+  (304, 'ENG', 'There is no SQL query.'),
+  (305, 'ENG', 'The connection string is missing.'),
+  (306, 'ENG', 'Enter both the server name and the database name.'),
   (1000, 'ENG', 'This is a demo version of the software|and it checks only three VAT numbers.||If you buy the activation key you will no longer have this limit.'),
   (1001, 'ENG', 'The application will now close: start the program again for the changes to take effect.'),
   (1002, 'ENG', 'Sorry, I cannot go on!'),
@@ -151,6 +187,20 @@ INSERT INTO AppTextForm VALUES ('frmMain', 'ENG',
   'menuform' || char(5) || 'File' || char(5) || char(5) || char(6) ||
   'menuform1' || char(5) || 'International settings' || char(5) || char(5) || char(6) ||
   'menuform11' || char(5) || 'Restore default settings' || char(5) || char(5) || char(6) ||
+  'tgmenu_clearfilterbar' || char(5) || 'Clear filter' || char(5) || char(5) || char(6) ||
+  'tgmenu_allowsortoff' || char(5) || 'Disable sorting on heading click' || char(5) || char(5) || char(6) ||
+  'tgmenu_allowsorton' || char(5) || 'Enable sorting on heading click' || char(5) || char(5) || char(6) ||
+  'tgmenu_viewnormal' || char(5) || 'Normal view' || char(5) || char(5) || char(6) ||
+  'tgmenu_viewinverted' || char(5) || 'Inverted view' || char(5) || char(5) || char(6) ||
+  'tgmenu_viewgroupby' || char(5) || 'Grouped view' || char(5) || char(5) || char(6) ||
+  'tgmenu_groupexpand' || char(5) || 'Expand groups' || char(5) || char(5) || char(6) ||
+  'tgmenu_groupcollapse' || char(5) || 'Collapse groups' || char(5) || char(5) || char(6) ||
+  'tgmenu_colssizeauto' || char(5) || 'Size columns to their content' || char(5) || char(5) || char(6) ||
+  'tgmenu_colssizeequal' || char(5) || 'Make column sizes uniform' || char(5) || char(5) || char(6) ||
+  'tgmenu_selcols' || char(5) || 'Select all columns' || char(5) || char(5) || char(6) ||
+  'tgmenu_hideselcols' || char(5) || 'Hide selected columns' || char(5) || char(5) || char(6) ||
+  'tgmenu_colsopenall' || char(5) || 'Show all columns' || char(5) || char(5) || char(6) ||
+  'tgmenu_selrows' || char(5) || 'Select all rows' || char(5) || char(5) || char(6) ||
   'tgdata.[caption]' || char(5) || 'Click a heading to sort, click the button beside a cell to zoom its text, click HERE for more options' || char(5) || char(5) || char(6) ||
   'tgdata.vatnumber' || char(5) || 'VAT number' || char(5) || char(5) || char(6) ||
   'tgdata.vatinfo' || char(5) || 'Info' || char(5) || char(5) || char(6) ||
@@ -210,3 +260,61 @@ INSERT INTO AppTextForm VALUES ('frmAbout', 'ENG',
   'groupbox3' || char(5) || 'Activation code' || char(5) || char(5) || char(6) ||
   'isdemo' || char(5) || 'DEMO VERSION' || char(13) || char(10) || 'with limitations' || char(5) || char(5) || char(6) ||
   'linkbuyita' || char(5) || 'BUY THE ACTIVATION CODE (click HERE if Italian customer subject to VAT)' || char(5) || char(5) || char(6));
+INSERT INTO AppTextForm VALUES ('frmDataReport', 'ENG',
+  'cmdprintersettings' || char(5) || char(5) || 'Printer properties' || char(5) || char(6) ||
+  'cmdprinterrefresh' || char(5) || char(5) || 'Refresh the list of printers' || char(5) || char(6) ||
+  'lblrptcopies' || char(5) || 'Number of copies' || char(5) || char(5) || char(6) ||
+  'chkpagelandscape' || char(5) || 'Landscape page orientation' || char(5) || char(5) || char(6) ||
+  'chkpagenocolor' || char(5) || 'Monochrome printing' || char(5) || char(5) || char(6) ||
+  'chkpagecollate' || char(5) || 'Collate copies' || char(5) || char(5) || char(6) ||
+  'lblpapersource' || char(5) || 'Paper source' || char(5) || char(5) || char(6) ||
+  'groupduplex' || char(5) || 'Two-sided' || char(5) || char(5) || char(6) ||
+  'optduplex0' || char(5) || 'Default' || char(5) || char(5) || char(6) ||
+  'optduplex1' || char(5) || 'Single-sided' || char(5) || char(5) || char(6) ||
+  'optduplex2' || char(5) || 'Vertical' || char(5) || char(5) || char(6) ||
+  'optduplex3' || char(5) || 'Horizontal' || char(5) || char(5) || char(6) ||
+  'cmdpreview' || char(5) || 'Preview' || char(5) || char(5) || char(6) ||
+  'cmdprint' || char(5) || 'Print' || char(5) || char(5) || char(6) ||
+  'cmdundo1' || char(5) || 'Cancel' || char(5) || char(5) || char(6) ||
+  'fileformat2' || char(5) || 'DOCX: Open XML Word, Microsoft Word 2007 or later' || char(5) || char(5) || char(6) ||
+  'fileformat3' || char(5) || 'XLS-XML: Xml spreadsheet, opens with Microsoft Excel 2003 or later' || char(5) || char(5) || char(6) ||
+  'fileformat4' || char(5) || 'RTF: opens with WordPad and Microsoft Word' || char(5) || char(5) || char(6) ||
+  'fileformat5' || char(5) || 'HTML: HTML file that opens with any browser' || char(5) || char(5) || char(6) ||
+  'fileformat7' || char(5) || 'CSV-1: field header row, fields delimited by semicolons' || char(5) || char(5) || char(6) ||
+  'fileformat8' || char(5) || 'CSV-2: field header row, fields delimited by TAB (ASC 9)' || char(5) || char(5) || char(6) ||
+  'fileformat9' || char(5) || 'CSV-3: field header row, fields delimited by commas, enclosed in double quotes if text fields' || char(5) || char(5) || char(6) ||
+  'groupcsv' || char(5) || 'if CSV' || char(5) || char(5) || char(6) ||
+  'localenumberformat' || char(5) || 'Numbers in the local format (if not selected, the international US format is used: 1234.56)' || char(5) || char(5) || char(6) ||
+  'localedateformat' || char(5) || 'Dates in the local format (if not selected, the international ISO format is used: yyyyMMdd)' || char(5) || char(5) || char(6) ||
+  'fileencoding1' || char(5) || 'UNICODE character encoding (international character set)' || char(5) || char(5) || char(6) ||
+  'fileencoding2' || char(5) || 'ASCII character encoding (7-bit ASCII character set)' || char(5) || char(5) || char(6) ||
+  'groupcsvwaf' || char(5) || 'Export' || char(5) || char(5) || char(6) ||
+  'optrows_0' || char(5) || 'All rows' || char(5) || char(5) || char(6) ||
+  'optrows_1' || char(5) || 'Selected rows' || char(5) || char(5) || char(6) ||
+  'optrows_2' || char(5) || 'Current row' || char(5) || char(5) || char(6) ||
+  'labelrptexportfile' || char(5) || 'File name' || char(5) || char(5) || char(6) ||
+  'linksetpathdesktop' || char(5) || 'Save to desktop' || char(5) || char(5) || char(6) ||
+  'linksetpathmydocuments' || char(5) || 'Save to the Documents folder' || char(5) || char(5) || char(6) ||
+  'linkopenfilefolder' || char(5) || 'Open folder' || char(5) || char(5) || char(6) ||
+  'export' || char(5) || 'Export' || char(5) || char(5) || char(6) ||
+  'gridexportto' || char(5) || 'Other formats' || char(5) || char(5) || char(6) ||
+  'cmdundo2' || char(5) || 'Cancel' || char(5) || char(5) || char(6) ||
+  'navback.page0' || char(5) || 'Print' || char(5) || char(5) || char(6) ||
+  'navback.page1' || char(5) || 'Export to file' || char(5) || char(5) || char(6));
+INSERT INTO AppTextForm VALUES ('frmDataReportPreview', 'ENG',
+  'frmdatareportpreview' || char(5) || 'Report preview' || char(5) || char(5) || char(6) ||
+  'menuoption' || char(5) || 'Options' || char(5) || char(5) || char(6) ||
+  'menuoutline' || char(5) || 'Document outline' || char(5) || char(5) || char(6) ||
+  'menurules' || char(5) || 'Rulers' || char(5) || char(5) || char(6));
+INSERT INTO AppTextForm VALUES ('frmConnectionString', 'ENG',
+  'label1' || char(5) || 'Example' || char(5) || char(5) || char(6) ||
+  'cmdtest' || char(5) || 'Test connection' || char(5) || char(5) || char(6) ||
+  'cmdundo' || char(5) || 'Cancel' || char(5) || char(5) || char(6) ||
+  'tgdata.parametro' || char(5) || 'Parameter' || char(5) || char(5) || char(6) ||
+  'tgdata.valore' || char(5) || 'Value' || char(5) || char(5) || char(6));
+INSERT INTO AppTextForm VALUES ('frmAppPasswordChange', 'ENG',
+  'kryptonlabel1' || char(5) || 'Current password' || char(5) || char(5) || char(6) ||
+  'kryptonlabel2' || char(5) || 'New password' || char(5) || char(5) || char(6) ||
+  'kryptonlabel3' || char(5) || 'Type the new password again here' || char(5) || char(5) || char(6) ||
+  'chknopassword' || char(5) || 'No password' || char(5) || char(5) || char(6) ||
+  'chkshowchars' || char(5) || 'Show as plain text' || char(5) || char(5) || char(6));

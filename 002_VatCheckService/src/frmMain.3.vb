@@ -361,7 +361,7 @@ Partial Public Class frmMain
             If Len(lsInfo) = 0 Then
               lbError = True
               lsInfo = LocalizeMessage(":#1042#:ERR: verifica non eseguita per problemi tecnici.")
-              lsInfo = lsInfo & " " & lsMessage & ")"
+              lsInfo = lsInfo & " (" & lsMessage & ")"
             End If
           End If
 

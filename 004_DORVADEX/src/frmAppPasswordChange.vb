@@ -56,8 +56,8 @@ Public Class frmAppPasswordChange
         Me.Hide()
     End Sub
 
-    Private Sub txtPassword2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPassword2.TextChanged
-        ' Only edits in the confirmation box re-check the match.
+    Private Sub txtPassword2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPassword1.TextChanged, txtPassword2.TextChanged
+        ' Edits in either new-password box re-check the match.
         Me.cmdOk.Enabled = txtPassword1.Text = txtPassword2.Text
     End Sub
 

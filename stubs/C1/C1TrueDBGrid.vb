@@ -43,6 +43,8 @@ Namespace C1.Win.C1TrueDBGrid
         Private mAllowAddNew, mNewRow, mNewDirty, mRowsQueued As Boolean
         Private ReadOnly mExpanded As New Dictionary(Of String, Boolean)
         Private mDragColumn As C1DataColumn
+        Private mPropBag As String
+        Private ReadOnly mBagColumns As New List(Of C1DataColumn)
         Friend EditColumn As C1DataColumn
         Friend EditText As String
 
@@ -110,7 +112,6 @@ Namespace C1.Win.C1TrueDBGrid
         Public Property ExtendRightColumn As Boolean
         Public Property MaintainRowCurrency As Boolean
         Public Property PictureFilterBar As Image
-        Public Property PropBag As String
         Public Property VisualStyle As VisualStyle
         Public Property LinesPerRow As Integer
         Public Property ViewCaptionWidth As Integer
@@ -139,6 +140,25 @@ Namespace C1.Win.C1TrueDBGrid
 #End Region
 
 #Region " Settings with behaviour "
+        ''' <summary>The designer's columns, read from the plain form of PropBag this stand-in takes:
+        ''' &lt;Blob&gt;&lt;DataCols&gt;&lt;C1DataColumn DataField="..." Caption="..." /&gt;...&lt;/DataCols&gt;&lt;/Blob&gt;.
+        ''' A bound column of that field gets the caption; AddRow fills these columns in order.</summary>
+        Public Property PropBag As String
+            Get
+                Return mPropBag
+            End Get
+            Set(value As String)
+                mPropBag = value
+                mBagColumns.Clear()
+                If Len(value) = 0 Then Return
+                Dim doc As New Xml.XmlDocument
+                doc.LoadXml(value)
+                For Each n As Xml.XmlElement In doc.GetElementsByTagName("C1DataColumn")
+                    mBagColumns.Add(New C1DataColumn(Me, n.GetAttribute("DataField")) With {.Caption = n.GetAttribute("Caption")})
+                Next
+            End Set
+        End Property
+
         Public Property Caption As String
             Get
                 Return mCaption.Text
@@ -274,7 +294,7 @@ Namespace C1.Win.C1TrueDBGrid
             Columns.Clear()
             If mTable IsNot Nothing Then
                 For Each dc As DataColumn In mTable.Columns
-                    Dim c As C1DataColumn = known.Find(Function(x) String.Equals(x.DataField, dc.ColumnName, StringComparison.OrdinalIgnoreCase))
+                    Dim c As C1DataColumn = known.Concat(mBagColumns).FirstOrDefault(Function(x) String.Equals(x.DataField, dc.ColumnName, StringComparison.OrdinalIgnoreCase))
                     If c Is Nothing Then c = New C1DataColumn(Me, dc.ColumnName) With {.Caption = dc.Caption}
                     c.DataField = dc.ColumnName
                     c.DataType = dc.DataType
@@ -339,7 +359,8 @@ Namespace C1.Win.C1TrueDBGrid
             If mTable Is Nothing Then SetDataBinding()
             Dim parts As String() = text.Split(delimiter)
             While mTable.Columns.Count < parts.Length
-                mTable.Columns.Add("Column" & mTable.Columns.Count.ToString())
+                Dim n As Integer = mTable.Columns.Count
+                mTable.Columns.Add(If(n < mBagColumns.Count, mBagColumns(n).DataField, "Column" & n.ToString()))
             End While
             mTable.Rows.Add(parts)
         End Sub
@@ -848,12 +869,26 @@ Namespace C1.Win.C1TrueDBGrid
                 row < RowCount
         End Function
 
-        Private Sub Grid_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs) Handles Grid.CellPainting
-            If Not HasButton(e.ColumnIndex, e.RowIndex) Then Return
-            e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
-            Dim r As New Rectangle(e.CellBounds.Right - CellButtonWidth - 1, e.CellBounds.Y + 1, CellButtonWidth, e.CellBounds.Height - 3)
-            ControlPaint.DrawButton(e.Graphics, r, ButtonState.Normal)
-            TextRenderer.DrawText(e.Graphics, "...", Font, r, SystemColors.ControlText)
+        ''' <summary>Draws a text with "&" as it is (Mono's cells take "&" as a mnemonic prefix), and the cell button.</summary>
+        Private Sub Grid_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs) Handles Grid.CellPainting, AltGrid.CellPainting
+            Dim text As String = TryCast(e.FormattedValue, String)
+            Dim plain As Boolean = e.RowIndex >= 0 AndAlso text IsNot Nothing AndAlso text.Contains("&")
+            Dim button As Boolean = sender Is Grid AndAlso HasButton(e.ColumnIndex, e.RowIndex)
+            If Not plain AndAlso Not button Then Return
+            e.Paint(e.ClipBounds, If(plain, DataGridViewPaintParts.All And Not DataGridViewPaintParts.ContentForeground, DataGridViewPaintParts.All))
+            If plain Then
+                Dim a As Integer = e.CellStyle.Alignment
+                Dim flags As TextFormatFlags = TextFormatFlags.NoPrefix Or TextFormatFlags.EndEllipsis Or
+                    If((a And &H222) <> 0, TextFormatFlags.HorizontalCenter, If((a And &H444) <> 0, TextFormatFlags.Right, TextFormatFlags.Left)) Or
+                    If((a And &H7) <> 0, TextFormatFlags.Top, If((a And &H700) <> 0, TextFormatFlags.Bottom, TextFormatFlags.VerticalCenter))
+                Dim selected As Boolean = (e.State And DataGridViewElementStates.Selected) <> 0
+                TextRenderer.DrawText(e.Graphics, text, e.CellStyle.Font, Rectangle.Inflate(e.CellBounds, -2, 0), If(selected, e.CellStyle.SelectionForeColor, e.CellStyle.ForeColor), flags)
+            End If
+            If button Then
+                Dim r As New Rectangle(e.CellBounds.Right - CellButtonWidth - 1, e.CellBounds.Y + 1, CellButtonWidth, e.CellBounds.Height - 3)
+                ControlPaint.DrawButton(e.Graphics, r, ButtonState.Normal)
+                TextRenderer.DrawText(e.Graphics, "...", Font, r, SystemColors.ControlText)
+            End If
             e.Handled = True
         End Sub
 
