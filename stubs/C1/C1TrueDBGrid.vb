@@ -1,9 +1,9 @@
 ' Stand-in for ComponentOne's C1.Win.C1TrueDBGrid.C1TrueDBGrid, written for this project: a grid
 ' control built on DataGridView with the members and behaviour the project's forms use (binding a
 ' DataTable, current-row Text/Value, bookmarks and selected rows, filter bar, sort, group-by and
-' inverted views, row and cell styles, edit/add/delete events, unbound rows). The DataGridView runs
-' in virtual mode over the table's DefaultView; its last line adds rows (Mono's own add-new line
-' for bound grids fails).
+' inverted views, row and cell styles, edit/add/delete events, unbound rows, the designer's columns
+' from PropBag). The DataGridView runs in virtual mode over the table's DefaultView; its last line
+' adds rows (Mono's own add-new line for bound grids fails).
 Namespace C1.Win.C1TrueDBGrid.BaseGrid
     ''' <summary>The frame the grid derives from; the project reads DataSource through it.</summary>
     Public MustInherit Class Frame
@@ -882,7 +882,7 @@ Namespace C1.Win.C1TrueDBGrid
                     If((a And &H222) <> 0, TextFormatFlags.HorizontalCenter, If((a And &H444) <> 0, TextFormatFlags.Right, TextFormatFlags.Left)) Or
                     If((a And &H7) <> 0, TextFormatFlags.Top, If((a And &H700) <> 0, TextFormatFlags.Bottom, TextFormatFlags.VerticalCenter))
                 Dim selected As Boolean = (e.State And DataGridViewElementStates.Selected) <> 0
-                TextRenderer.DrawText(e.Graphics, text, e.CellStyle.Font, Rectangle.Inflate(e.CellBounds, -2, 0), If(selected, e.CellStyle.SelectionForeColor, e.CellStyle.ForeColor), flags)
+                TextRenderer.DrawText(e.Graphics, text, e.CellStyle.Font, New Rectangle(e.CellBounds.X, e.CellBounds.Y, e.CellBounds.Width - 2, e.CellBounds.Height - 2), If(selected, e.CellStyle.SelectionForeColor, e.CellStyle.ForeColor), flags)
             End If
             If button Then
                 Dim r As New Rectangle(e.CellBounds.Right - CellButtonWidth - 1, e.CellBounds.Y + 1, CellButtonWidth, e.CellBounds.Height - 3)
