@@ -173,7 +173,7 @@ Module modVatCheckService
         AppInfo.sAppSqlUser = ""
         AppInfo.sAppSqlPassword = ""
         '
-        AppInfo.bAutoExclude = False
+        AppInfo.bAutoExclude = True
         AppInfo.bRetryOnAllResponse = False
         '
         AppInfo.sRequesterCountryCode = ""
