@@ -214,14 +214,15 @@ Public Class NetAppOLEDB
                     pDictionary = New StringDictionary
 
                     With oRd
-                        .Read()
-
-                        For i As Integer = 0 To .FieldCount - 1
-                            ' StringDictionary stores keys in lowercase, so lookups ignore case. A
-                            ' repeated column name makes Add throw, which returns False with the
-                            ' dictionary partly filled. DBNull values become empty strings.
-                            pDictionary.Add(.GetName(i), .Item(i).ToString)
-                        Next
+                        ' An empty result (allowed by pbIfEmptyReturn) leaves the new dictionary empty.
+                        If .Read() Then
+                            For i As Integer = 0 To .FieldCount - 1
+                                ' StringDictionary stores keys in lowercase, so lookups ignore case. A
+                                ' repeated column name makes Add throw, which returns False with the
+                                ' dictionary partly filled. DBNull values become empty strings.
+                                pDictionary.Add(.GetName(i), .Item(i).ToString)
+                            Next
+                        End If
 
                     End With
 
@@ -267,10 +268,11 @@ Public Class NetAppOLEDB
                                             Optional ByVal pbIfEmptyReturn As Boolean = False) As Boolean
 
         Dim bOk As Boolean = True
+        Dim oConn As OleDbConnection = Nothing
 
         If bOk Then
             Try
-                Dim oConn As New OleDbConnection(psConnect)
+                oConn = New OleDbConnection(psConnect)
                 oConn.Open()
 
                 Dim oCmd As New OleDbCommand(psSql, oConn)
@@ -288,6 +290,7 @@ Public Class NetAppOLEDB
 
             Catch ex As Exception
                 bOk = False
+                If oConn IsNot Nothing Then oConn.Dispose()
                 ' The SQL text is added to the message so the user sees which statement failed.
                 ShowError(ex.Message, "||SQL:|", psSql)
             Finally
