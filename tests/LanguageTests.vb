@@ -34,7 +34,7 @@ Public Class LanguageTests
         Assert.Equal("English", sDescription)
         Assert.True(oForm.IsDisposed)
         TakeQuitMessage()
-        Assert.Equal({"ENG", "MM-dd-yyyy", ","}, {"Language", "DateFormat", "CurThousandSep"}.Select(Function(s) Sql("SELECT ItemValue FROM AppInfo WHERE ItemID = '" & s & "'")))
+        Assert.Equal({"ENG", "MM/dd/yyyy", ","}, {"Language", "DateFormat", "CurThousandSep"}.Select(Function(s) Sql("SELECT ItemValue FROM AppInfo WHERE ItemID = '" & s & "'")))
 
         ' the next start asks nothing and is English
         AppSettings.sDateFormat = ""
@@ -42,7 +42,7 @@ Public Class LanguageTests
             oForm = OpenMain(oAnswers)
             Assert.Equal({"About ..."}, oAnswers.Texts.Select(Function(s) s.Split("|"c)(0).Trim()))
         End Using
-        Assert.Equal("MM-dd-yyyy", AppSettings.sDateFormat)
+        Assert.Equal("MM/dd/yyyy", AppSettings.sDateFormat)
         Assert.Equal("Check", oForm.cmdCheck.Text)
 
         ' undo keeps the settings and the program open

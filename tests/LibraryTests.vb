@@ -92,6 +92,10 @@ Public Class LibraryTests
                                                         CvAs(DBNull.Value, AppConvertAsEnum.AsBoolean)})
         ' CvDec: "." is the decimal point whatever the culture, text without a number is 0
         Assert.Equal(New Object() {12.5D, 0D, 7D}, {CvAs("12.5", AppConvertAsEnum.AsDecimal), CvAs("abc", AppConvertAsEnum.AsDecimal), CvAs(7, AppConvertAsEnum.AsDecimal)})
+        ' CvStr invariant: a number keeps its decimals with "." whatever the thousand separator
+        Assert.Equal("12.5", CvStr(12.5D, True))
+        ' PathSlash: a backslash added, or taken away with the remove flag
+        Assert.Equal({"C:\data\", "C:\data"}, {PathSlash("C:\data"), PathSlash("C:\data\", True)})
     End Sub
 
 End Class

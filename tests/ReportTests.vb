@@ -101,17 +101,23 @@ Public Class ReportTests
                            ExportAs(f, "CSV-3H", sCsv)
                            ' "Apri cartella": no file manager opens a folder here, and nothing is shown
                            CallPrivate(f, "linkOpenFileFolder_LinkClicked", Ctl(Of Control)(f, "linkOpenFileFolder"), EventArgs.Empty)
+                           ' a file in the program's folder
+                           Ctl(Of RadioButton)(f, "optRows_0").Checked = True
+                           ExportAs(f, "CSV-1H", IO.Path.Combine(Folder, "lista.csv"))
                            Ctl(Of Button)(f, "cmdUndo2").PerformClick()
                        End Sub),
                 Answers.Press(DialogResult.OK), Answers.Press(DialogResult.OK), Answers.Press(DialogResult.OK), Answers.Press(DialogResult.OK),
-                Answers.Press(DialogResult.OK), Answers.Press(DialogResult.No))
+                Answers.Press(DialogResult.OK), Answers.Press(DialogResult.No), Answers.Press(DialogResult.OK))
             Dim oForm As VatCheckService.frmMain = MainWithList(oAnswers)
             oForm.tgData.SelectedRows.Add(0)
             oForm.tgData.SelectedRows.Add(2)
             ClickItem(oForm.cmdExport)
             ShowMessage(AppMessageStyleEnum.WAIT_popup, "")
             Assert.Empty(msErrors)
-            Assert.Equal(8, oAnswers.Texts.Count)
+            Assert.Equal(9, oAnswers.Texts.Count)
+            Assert.Contains("terminata.", oAnswers.Texts(8))
+            Assert.True(IO.File.Exists(IO.Path.Combine(Folder, "lista.csv")))
+            IO.File.Delete(IO.Path.Combine(Folder, "lista.csv"))
             Assert.Contains("Manca il nome del file su cui esportare il report.", oAnswers.Texts(2))
             Assert.Contains("Esportazione sul file " & IO.Path.Combine(msDir, "lista.pdf") & " conclusa.", oAnswers.Texts(3))
             Assert.Contains("Esportazione su file CSV " & sCsv & " terminata." & vbCrLf & vbCrLf & "Record esportati: 2", oAnswers.Texts(6))
@@ -172,7 +178,8 @@ Public Class ReportTests
     <Fact>
     Public Sub XmlOfSelectedRowsAndSpreadsheetOfAllRows()
         IO.Directory.CreateDirectory(msDir)
-        Using oAnswers As New Answers(Answers.Click("cmdOk"), Answers.Press(DialogResult.OK), Answers.Press(DialogResult.OK), Answers.Press(DialogResult.OK)),
+        Using oAnswers As New Answers(Answers.Click("cmdOk"), Answers.Press(DialogResult.OK), Answers.Press(DialogResult.OK), Answers.Press(DialogResult.OK),
+                                      Answers.Press(DialogResult.OK), Answers.Press(DialogResult.OK)),
               oReport As New frmDataReport
             Dim oForm As VatCheckService.frmMain = MainWithList(oAnswers)
             Dim oGrid As C1.Win.C1TrueDBGrid.C1TrueDBGrid = oForm.tgData
@@ -201,6 +208,17 @@ Public Class ReportTests
                          oRows(1).Descendants(ss + "Data").Take(4).Select(Function(d) d.Attribute(ss + "Type").Value & " " & d.Value).ToArray())
             Assert.Equal("String IT00011122233", oRows(3).Descendants(ss + "Data").Select(Function(d) d.Attribute(ss + "Type").Value & " " & d.Value).First())
             Assert.Contains("Esportazione su file XML.XLS " & sXls & " terminata." & vbCrLf & vbCrLf & "Record esportati: 3", oAnswers.Texts(3))
+            ' a filtered grid: the spreadsheet holds the rows it shows
+            oGrid.Columns("VatNumber").FilterText = "DE"
+            CallPrivate(oReport, "DataExportXML_XLS", oGrid, C1.Win.C1TrueDBGrid.RowSelectorEnum.All, sXls)
+            Assert.Equal({"Partita I.V.A.", "DE000111222"}, Xml.Linq.XDocument.Load(sXls).Descendants(ss + "Row").Select(Function(r) r.Descendants(ss + "Data").First().Value).ToArray())
+            ' a column name that is no XML name gets an encoded element name
+            Dim oTable As New DataTable
+            oTable.Columns.Add("Ragione sociale")
+            oTable.Rows.Add("Rossi & C.")
+            oGrid.DataSource = oTable
+            CallPrivate(oReport, "DataExportXML", oGrid, C1.Win.C1TrueDBGrid.RowSelectorEnum.All, sXml)
+            Assert.Equal("Rossi & C.", Xml.Linq.XDocument.Load(sXml).Root.Element("Row").Element("Ragione_x0020_sociale").Value)
             oForm.Close()
         End Using
         IO.Directory.Delete(msDir, True)

@@ -1241,7 +1241,7 @@ Public Class NetAppCore
 					' YesNo_no makes No the default button, so an accidental Enter does not delete
 					' anything.
 					If NetAppCore.ShowMessage(NetAppCore.AppMessageStyleEnum.YesNo_no, ":#120#:Elimino le {0} righe selezionate?") Then
-						' A failure ends the loop without a message. Rows deleted before it stay
+						' A failure ends the loop with its message. Rows deleted before it stay
 						' deleted, and the result remains False.
 						Try
 							' Deletes from the last selected entry back to the first. When the
@@ -1253,6 +1253,7 @@ Public Class NetAppCore
 							Next
 							lbAnswer = True
 						Catch ex As Exception
+							ShowError(ex.Message)
 						End Try
 					End If
 				End If
@@ -1443,7 +1444,7 @@ Public Class NetAppCore
 				If poGrid.DataView <> DataViewEnum.Form Then
 					Dim li As Integer
 					poGrid.SelectedRows.Clear()
-					For li = 0 To poGrid.RowCount
+					For li = 0 To poGrid.RowCount - 1
 						poGrid.SelectedRows.Add(li)
 					Next
 				End If
@@ -2302,7 +2303,7 @@ Public Class NetAppCore
 
 		Dim lbAnswer As Boolean = True
 		Dim lsConnectionString As String = VistaDbConnect(psDatabaseFile)
-		Dim loConn As VistaDB.Provider.VistaDBConnection
+		Dim loConn As VistaDB.Provider.VistaDBConnection = Nothing
 		Dim loCmd As VistaDB.Provider.VistaDBCommand = Nothing
 
 		If lbAnswer Then
@@ -2319,6 +2320,7 @@ Public Class NetAppCore
 				End If
 			Catch ex As Exception
 				lbAnswer = False
+				If loConn IsNot Nothing Then loConn.Close()
 				ShowMessageOk(ex.Message)
 			Finally
 			End Try
@@ -2762,8 +2764,8 @@ Public Class NetAppCore
 
 			Try
 				' Invariant mode chooses by runtime type. Strings also map "s", "si", "y", "yes",
-				' "n" and "no"; dates use sDateFormat; numbers lose the thousand separator;
-				' booleans give "1" or "0"; other objects give "".
+				' "n" and "no"; dates use sDateFormat; numbers holding both "," and "." lose the
+				' thousand separator; booleans give "1" or "0"; other objects give "".
 				If pbInvariantCulture Then
 
 					Dim ltObjectType As AppObjectTypeIsEnum = ObjectTypeIs(poValue)
@@ -2786,7 +2788,6 @@ Public Class NetAppCore
 							'I decimali sono stati memorizzati, trasmessi e contabilizzati separati dall'importo da un punto.
 							Dim ldAnswer As Decimal = 0
 							If IsNumeric(lsAnswer) Then
-								lsAnswer = lsAnswer.Replace(NetAppCore.AppSettings.sCurThousandSep, "")
 								Dim lbHasDecimalComma As Boolean = lsAnswer.Contains(",")
 								Dim lsHasDecimalDot As Boolean = lsAnswer.Contains(".")
 								If lbHasDecimalComma Then
@@ -3077,12 +3078,12 @@ Public Class NetAppCore
 	Public Shared Sub Delay(ByVal pdSeconds As Double)
 		Dim start As Double
 		Dim dTempWaitDone As Double
-		' Busy loop on Timer, which counts seconds since midnight. The thread spins for pdSeconds
-		' and processes no window messages, so nothing repaints meanwhile.
-		start = Microsoft.VisualBasic.DateAndTime.Timer
+		' Busy loop on the clock in seconds, which runs on past midnight. The thread spins for
+		' pdSeconds and processes no window messages, so nothing repaints meanwhile.
+		start = Date.UtcNow.Ticks / TimeSpan.TicksPerSecond
 		dTempWaitDone = start + pdSeconds
 		Do
-		Loop While (Microsoft.VisualBasic.DateAndTime.Timer < dTempWaitDone)
+		Loop While (Date.UtcNow.Ticks / TimeSpan.TicksPerSecond < dTempWaitDone)
 	End Sub
 
 #Region " T R I M "
@@ -3123,13 +3124,12 @@ Public Class NetAppCore
 
 #End Region
 
-	''' <summary> return path ending with a backslash </summary>
+	''' <summary> return path ending with a backslash, or without it when pbSlashRemove </summary>
 	Public Shared Function PathSlash(ByVal psPath As String _
 																	 , Optional ByVal pbSlashRemove As Boolean = False _
 																	 ) As String
 		If pbSlashRemove Then
-			If psPath.EndsWith("\") Then psPath = psPath.Remove(psPath.Length)
-			If psPath.EndsWith("\") = False Then psPath += "\"
+			If psPath.EndsWith("\") Then psPath = psPath.Remove(psPath.Length - 1)
 		Else
 			' A backslash is appended only when missing: "C:\data" becomes "C:\data\".
 			If psPath.EndsWith("\") = False Then psPath += "\"

@@ -40,8 +40,8 @@ Public Class frmAppPasswordChange
     Private Sub cmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
         ' ctrl passw attuale
         Dim sActual As String = txtPassword.Text.Trim
-        ' Only the typed value is trimmed; the stored password is compared as passed in.
-        If sActual = msPasswordNow Then
+        ' Both the typed and the stored password are compared trimmed.
+        If sActual = msPasswordNow.Trim Then
             mbReturnOk = True
             Me.Hide()
         Else

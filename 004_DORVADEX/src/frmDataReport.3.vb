@@ -49,7 +49,9 @@ Partial Public Class frmDataReport
 
         '--- caricato il cassetto di stampa
         If Len(lsTrayCell) Then
-          .DefaultPageSettings.PaperSource.SourceName = lsTrayCell
+          For Each loPaperSource As Printing.PaperSource In .PaperSources
+            If loPaperSource.SourceName = lsTrayCell Then .DefaultPageSettings.PaperSource = loPaperSource
+          Next
         End If
         '--- caricato duplex
         If .CanDuplex Then
@@ -183,14 +185,14 @@ Partial Public Class frmDataReport
       lsFileExt = FileNameToken(lsExportFile, AppFileNameTokenEnum.FileExtension)
       lsDirName = FileNameToken(lsExportFile, AppFileNameTokenEnum.DirectoryName)
       If lsDirName.ToLower = My.Application.Info.DirectoryPath.ToLower Then
-        lsExportFile = lsDrive & "\" & lsExportFile
+        lsExportFile = lsDrive & lsDirName & "\" & FileNameToken(lsExportFile)
       End If
-      If lsFileExt.ToLower <> lsExportFormatFileExt.ToLower Then
+      If lsFileExt <> "" And lsFileExt.ToLower <> lsExportFormatFileExt.ToLower Then
         lsExportFile = ExportFileExtensionReplace(lsExportFile, lsExportFormat)
         ShowMessage(AppMessageStyleEnum.WAIT_popup, ":#107#:Attenzione, l'estensione del file é stata sostituita perchè incoerente con il formato di esportazione.")
-      ElseIf lsFileExt = "" Then
+      ElseIf lsFileExt = "" And lsExportFormatFileExt <> "" Then
         '--- se il nome del file non ha estensione la aggiunge
-        lsExportFile = lsExportFile & "." & lsFileExt
+        lsExportFile = lsExportFile & "." & lsExportFormatFileExt
       End If
 
       '----------------------------------------------------
@@ -555,9 +557,9 @@ Partial Public Class frmDataReport
     Else
       '--- assegna un nome default Report.<formato>
       Dim lsExportFormat As String = ExportFormatGet()
-      ' The XLS-XML format gets a default name with the "xls" extension, giving Report.xls.
+      ' The format's file extension names the default, e.g. Report.xls for XLS-XML and Report.csv for CSV-1H.
       If lsExportFormat.ToLower = "xls-xml" Then lsExportFormat = "xls"
-      lsFileName = "Report" & "." & lsExportFormat
+      lsFileName = "Report" & "." & ExportFileExtension(lsExportFormat)
     End If
     RptExportFile.Text = lsDefPath & "\" & lsFileName
 

@@ -195,7 +195,7 @@ Partial Public Class frmDataReport
                             'Colonna Datarow
                             loTypeIs = SystemTypeIs(loCol.DataType, True, True)
                             loValue = loDRw.Item(loCol.ColumnName)
-                            lsFieldRowName = loCol.ColumnName
+                            lsFieldRowName = System.Xml.XmlConvert.EncodeLocalName(loCol.ColumnName)
 
                             'ritorno il valore adatato per excel
                             lsFieldRowValue = DataExportXML_value(loValue, loTypeIs)
@@ -224,7 +224,7 @@ Partial Public Class frmDataReport
 
                         'Colonna Datarow
                         loValue = loColumn.Value
-                        lsFieldRowName = loColumn.DataField
+                        lsFieldRowName = System.Xml.XmlConvert.EncodeLocalName(loColumn.DataField)
 
                         'ritorno il valore adatato per excel
                         lsFieldRowValue = DataExportXML_value(loValue, loTypeIs)
@@ -262,7 +262,7 @@ Partial Public Class frmDataReport
 
                             'Colonna Datarow
                             loValue = loColumn.Value
-                            lsFieldRowName = loColumn.DataField
+                            lsFieldRowName = System.Xml.XmlConvert.EncodeLocalName(loColumn.DataField)
 
                             'ritorno il valore adatato per excel
                             lsFieldRowValue = DataExportXML_value(loValue, loTypeIs)
@@ -457,7 +457,7 @@ Partial Public Class frmDataReport
                 ' The caption row uses the grid captions, in grid column order, which is the
                 ' same order as the data cells below.
                 loStream.Write(vbTab & "<Cell ss:StyleID=""BoldColumn""><Data ss:Type=""String"">")
-                loStream.Write(loColumn.Caption)
+                loStream.Write(DataExportXML_value(loColumn.Caption, AppObjectTypeIsEnum.isString))
                 loStream.WriteLine("</Data>")
                 loStream.WriteLine(vbTab & "</Cell>")
             Next
@@ -476,11 +476,11 @@ Partial Public Class frmDataReport
                     ' The sheet counter is reset here, and the new-sheet check applies only
                     ' when exporting all rows. A selection of any size stays on one sheet.
                     lnSheetRow = 0
-                    lnTotalRows = loTable.Rows.Count
+                    lnTotalRows = poGrid.RowCount
 
-                    ' The row index runs over the table's row count, but values are read
-                    ' through the grid at RowBookmark(RowNr), so they follow the grid's row
-                    ' order and columns.
+                    ' The row index runs over the rows the grid shows, and values are read
+                    ' through the grid at RowBookmark(RowNr), so they follow the grid's filter,
+                    ' row order and columns.
                     For RowNr As Integer = 0 To lnTotalRows - 1
 
                         'faccio vedere il progress

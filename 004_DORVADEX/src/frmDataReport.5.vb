@@ -428,11 +428,11 @@ Partial Public Class frmDataReport
 
     '*** verifica il formato del file ***
     If (lbResult = True) Then
-      ' The suffix is read before upper-casing. "X" turns on both the header line and the table
+      ' The suffix is read after upper-casing. "X" turns on both the header line and the table
       ' definition, while "H" turns on the header line only.
+      psCsvFormat = psCsvFormat.ToUpper
       llCom = (Strings.Right(psCsvFormat, 1) = "H" Or Strings.Right(psCsvFormat, 1) = "X")
       lbTable = (Strings.Right(psCsvFormat, 1) = "X")
-      psCsvFormat = psCsvFormat.ToUpper
       ' A format not listed here leaves both the separator and the delimiter empty.
       Select Case psCsvFormat
         Case "CSV-1", "CSV-1H", "CSV-X"
@@ -499,9 +499,10 @@ Partial Public Class frmDataReport
               lsDataColumnsTable = lsDataColumnsTable & ",[" & lsDataColumn & "] [datetime] NULL"
             Case TypeCode.Decimal, TypeCode.Double, TypeCode.Single
               lsDataColumnsTable = lsDataColumnsTable & ",[" & lsDataColumn & "] [decimal](19, 6) NULL"
-            Case TypeCode.Int16, TypeCode.Int32, TypeCode.Int64, TypeCode.UInt16, TypeCode.UInt32, TypeCode.UInt64
-              ' Every integer width, including Int64 and UInt64, is declared as int.
+            Case TypeCode.Int16, TypeCode.Int32, TypeCode.UInt16
               lsDataColumnsTable = lsDataColumnsTable & ",[" & lsDataColumn & "] [int] NULL"
+            Case TypeCode.Int64, TypeCode.UInt32, TypeCode.UInt64
+              lsDataColumnsTable = lsDataColumnsTable & ",[" & lsDataColumn & "] [bigint] NULL"
             Case TypeCode.Empty, TypeCode.DBNull, TypeCode.Object
               lsDataColumnsTable = lsDataColumnsTable & ",[" & lsDataColumn & "] [varbinary](MAX) NULL"
             Case TypeCode.SByte

@@ -57,7 +57,7 @@ Public Class frmLocalizeSettings
         ' defaults set above.
         If mbReturnOk Then
             psLanguage = LanguageID.Text
-            psDateFormat = IIf(radioDMY.Checked, "dd/MM/yyyy", "MM-dd-yyyy")
+            psDateFormat = IIf(radioDMY.Checked, "dd/MM/yyyy", "MM/dd/yyyy")
             ' The argument holds the thousands separator, so a decimal comma returns "." and a
             ' decimal point returns ",".
             psCurThousandSep = IIf(radioDecimalComma.Checked, ".", ",")
