@@ -7,5 +7,5 @@ mono stubs/vies/bin/Debug/net48/vies.exe 8711 &
 VIES=$!
 trap 'kill $VIES 2>/dev/null' EXIT
 export MONO_IOMAP=all
-PROGRAM=002_VatCheckService/src/bin/Debug/net48/VatCheckService.exe
+PROGRAM=VatCheckService/bin/Debug/net48/VatCheckService.exe
 if [ -n "$DISPLAY" ]; then mono "$PROGRAM"; else xvfb-run -a -s "-screen 0 1280x1024x24" mono "$PROGRAM"; fi

@@ -116,8 +116,8 @@ Public Class LanguageTests
         Assert.Equal({"Member state codes", "State", "File"}, aConfig)
         ' the grid's header menu, and an English row for every message the code marks
         Assert.Equal("Clear filter", oForm.tgmenu_ClearFilterbar.Text)
-        Dim aMarkers As String() = (From d In IO.Directory.GetDirectories(IO.Path.Combine(Folder, "..", "..", "..", ".."), "00*")
-                                    From f In IO.Directory.GetFiles(d, "*.vb", IO.SearchOption.AllDirectories)
+        Dim aMarkers As String() = (From d In {"DORVADEX", "VatCheckService"}
+                                    From f In IO.Directory.GetFiles(IO.Path.Combine(Folder, "..", "..", "..", "..", d), "*.vb", IO.SearchOption.AllDirectories)
                                     From m In Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(f), ":#\d+#:").Cast(Of Text.RegularExpressions.Match)
                                     Select m.Value).Distinct().ToArray()
         Assert.True(aMarkers.Length > 90)
