@@ -1,6 +1,4 @@
 Imports ComponentFactory.Krypton.Toolkit
-Imports NetAppCore
-Imports NetAppIdentity
 
 Friend Class frmAbout
     ''' <summary>
@@ -28,7 +26,7 @@ Friend Class frmAbout
         If sLink.ToLower.StartsWith("mailto:") Then
 
         Else
-            AppSharedSet(0, AppIdentityInfo.sAppEmail)
+            AppSharedSet(AppSharedGetEnum.appEmail, AppIdentityInfo.sAppEmail)
             If bIsDemo Then
                 ' Proponi di acquistare entro 48 ore a distanza di scadenza
                 sMsg = ":#50#:Puoi acquistare il codice di attivazione on-line, pagando con CARTA di CREDITO o tramite PAYPAL.  Riceverai il codice all'indirizzo e-mail da te indicato entro pochi minuti dall'avvenuto pagamento. Se entro 48 ore non ti fosse pervenuto, scrivi a {0}. Per pagare tramite BONIFICO BANCARIO, per favore scrivere a {0}."
@@ -68,14 +66,14 @@ Friend Class frmAbout
     End Function
 
     ''' <summary>
-    ''' Ctrl+Alt+Up or Down reruns form localization; its result is not used.
+    ''' Ctrl+Alt+Up or Down reruns form localization.
     ''' </summary>
     Private Sub Me_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.Control AndAlso e.Alt Then
             Select Case e.KeyCode
                 Case Keys.Up, Keys.Down
                     Me.Cursor = Cursors.WaitCursor
-                    Dim bOk = LocalizeForm(Me, Nothing, Nothing)
+                    LocalizeForm(Me, Nothing, Nothing)
                     Me.Cursor = Cursors.Default
             End Select
         End If
@@ -88,8 +86,7 @@ Friend Class frmAbout
         Try
             ' The site is stored without a scheme; the prefix lets Process.Start open it as a URL.
             ' Failures are ignored.
-            Dim sTarget As String = "http://" & linkWWW.Text
-            Dim proc As Process = Process.Start(sTarget)
+            Process.Start("http://" & linkWWW.Text)
         Catch ex As Exception
         End Try
         Me.Cursor = Cursors.Default
@@ -114,7 +111,7 @@ Friend Class frmAbout
 
         Me.TopMost = False
         Try
-            Dim proc As Process = Process.Start(sLink)
+            Process.Start(sLink)
         Catch ex As Exception
         End Try
         Me.Cursor = Cursors.Default
