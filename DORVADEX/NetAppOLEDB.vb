@@ -1,5 +1,3 @@
-Imports NetAppCore
-
 Imports System
 Imports System.Data
 Imports System.Data.OleDb
@@ -118,7 +116,6 @@ Public Class NetAppOLEDB
                                    ByVal psFieldRet As String, _
                                    Optional ByVal peRetValueAs As AppConvertAsEnum = AppConvertAsEnum.NoConvert) As Object
 
-        Dim bOk As Boolean = True
         Dim oRet As Object = Nothing
 
         Dim oCmd As OleDbCommand = Nothing
@@ -147,7 +144,6 @@ Public Class NetAppOLEDB
                 End If
 
             Catch ex As Exception
-                bOk = False
                 ShowError(ex.Message)
             Finally
                 If oRd IsNot Nothing Then
@@ -334,7 +330,6 @@ Public Class NetAppOLEDB
         AppSettings.DbExecuteRecordsAffected = 0
         AppSettings.DbExecuteErrorText = ""
 
-        Dim nRowsAffectes As Integer
         Dim oCmd As OleDbCommand = Nothing
 
         Using oConn As New OleDbConnection(psConnect)
@@ -344,9 +339,7 @@ Public Class NetAppOLEDB
                 oCmd = New OleDbCommand(psSql, oConn)
                 ' This is 1800 seconds, which is 30 minutes, allowing long update batches.
                 oCmd.CommandTimeout = 1800
-                nRowsAffectes = oCmd.ExecuteNonQuery()
-
-                AppSettings.DbExecuteRecordsAffected = nRowsAffectes
+                AppSettings.DbExecuteRecordsAffected = oCmd.ExecuteNonQuery()
 
             Catch ex As Exception
                 bOk = False

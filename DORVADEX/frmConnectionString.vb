@@ -54,7 +54,7 @@ Public Class frmConnectionString
                     Exit Sub
             End Select
             Me.Cursor = Cursors.WaitCursor
-            Dim mbOK As Boolean = NetAppCore.LocalizeForm(Me, Nothing, Nothing)
+            NetAppCore.LocalizeForm(Me, Nothing, Nothing)
             Me.Cursor = Cursors.Default
         End If
     End Sub
@@ -70,19 +70,11 @@ Public Class frmConnectionString
     End Sub
 
     Private Sub cmdTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTest.Click
-        Dim mbRes As Boolean
-        Dim msConnStr As String
-        Dim msMsg(0) As String
-
         Me.Cursor = Cursors.WaitCursor
 
-        msConnStr = Me.StringBuild
-
         ' Only success is reported here.
-        mbRes = NetAppOLEDB.OleDbConnOk(msConnStr)
-        If mbRes = True Then
-            msMsg(0) = ":#300#:Connessione riuscita."
-            NetAppCore.ShowMessageOk(msMsg)
+        If NetAppOLEDB.OleDbConnOk(Me.StringBuild) Then
+            NetAppCore.ShowMessageOk(":#300#:Connessione riuscita.")
         End If
 
         Me.Cursor = Cursors.Default
@@ -96,17 +88,17 @@ Public Class frmConnectionString
     ' *****************************************************************************
     '
     Private Sub StringSplit(ByVal psString As String)
-        Dim msArray() As String
+        Dim lsPairs() As String
         Dim i As Integer
-        Dim msStrTemp As String
+        Dim lsPair As String
 
         Me.tgData.SetDataBinding()
-        msArray = psString.Split(";"c)
-        For i = 0 To msArray.Length - 1
-            msStrTemp = msArray(i)
+        lsPairs = psString.Split(";"c)
+        For i = 0 To lsPairs.Length - 1
+            lsPair = lsPairs(i)
             ' Empty segments from ";;" or a trailing ";" are skipped.
-            If Len(msStrTemp) Then
-                Me.tgData.AddRow(msStrTemp, "="c)
+            If Len(lsPair) Then
+                Me.tgData.AddRow(lsPair, "="c)
             End If
         Next
         tgData.Rebind(True)
@@ -114,23 +106,23 @@ Public Class frmConnectionString
 
     Private Function StringBuild() As String
         Dim i As Integer
-        Dim msRet As String = ""
-        Dim msTmp1 As String = ""
-        Dim msTmp2 As String = ""
+        Dim lsRet As String = ""
+        Dim lsName As String = ""
+        Dim lsValue As String = ""
         '
         ' Legge la griglia e riconcatena la stringa dei comandi
         ' rispettando lo standard.
         '
         For i = 0 To Me.tgData.RowCount - 1
-            msTmp1 = NetAppCore.CvStr(tgData.Item(i, 0), False).Trim
-            msTmp2 = NetAppCore.CvStr(tgData.Item(i, 1), False).Trim
+            lsName = NetAppCore.CvStr(tgData.Item(i, 0), False).Trim
+            lsValue = NetAppCore.CvStr(tgData.Item(i, 1), False).Trim
             ' Rows with a blank name are dropped. Each pair ends with ";", e.g. "A=1;B=2;". An
             ' empty grid gives "".
-            If Len(msTmp1) Then
-                msRet = msRet & msTmp1 & "=" & msTmp2 & ";"
+            If Len(lsName) Then
+                lsRet = lsRet & lsName & "=" & lsValue & ";"
             End If
         Next
-        StringBuild = msRet
+        StringBuild = lsRet
     End Function
 
     Private Sub tgData_AfterColUpdate(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.ColEventArgs) Handles tgData.AfterColUpdate
