@@ -332,7 +332,7 @@ Public Class NetAppCore
 				lsSql = "Select ItemID From [AppInfo] Where ItemID = '" & Replace(lsItemID, "'", "''") & "'"
 				' A missing row reads back as "". Existing rows are never overwritten, so
 				' dictionary values only seed new keys.
-				If VistaDbRead(lsSql, lsDatabaseFile, AppConvertAsEnum.AsString) = "" Then
+				If CStr(VistaDbRead(lsSql, lsDatabaseFile, AppConvertAsEnum.AsString)) = "" Then
 
 					'Write new Info no exists
 					lsValue = Replace(NetAppCore.AppSettings.UserInfo.Item(lsItemID), "'", "''")
