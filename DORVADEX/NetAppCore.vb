@@ -787,7 +787,6 @@ Public Class NetAppCore
 																		 , ByVal ParamArray psTokens() As String _
 																		 ) As Boolean
 
-		Dim lsMsgResponse As String = ""
 		Dim lsMsgIcon As String = ""
 		Dim lsMsgStyle As String = ""
 		Dim lsMsg As String
