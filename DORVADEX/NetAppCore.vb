@@ -1433,7 +1433,7 @@ Public Class NetAppCore
 					loDlg.Dispose()
 				Finally
 					If loDlg IsNot Nothing Then
-						CType(loDlg, IDisposable).Dispose()
+						loDlg.Dispose()
 					End If
 				End Try
 
