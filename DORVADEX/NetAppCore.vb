@@ -1747,7 +1747,7 @@ Public Class NetAppCore
 				loTokens.Add(lsItem, lsToken)
 			Next
 
-			Dim loLabel As String = "Form"
+			Dim lsTypeName As String = "Form"
 			Dim lsText As String = poForm.Name.ToLower
 			If loTokens.Contains(lsText) Then
 				lsTraduction = CStr(loTokens(lsText))
@@ -1760,9 +1760,9 @@ Public Class NetAppCore
 			'Get all form controls
 			Dim loControls As Microsoft.VisualBasic.Collection = NetAppCore.FormControlsCollection(poForm)
 			For Each loCtl As Control In loControls
-				loLabel = loCtl.GetType.Name
+				lsTypeName = loCtl.GetType.Name
 				lsText = loCtl.Name.ToLower
-				Select Case loLabel
+				Select Case lsTypeName
 					' Matching uses the exact runtime type name, so derived controls with a type
 					' name of their own are not localized.
 					Case "KryptonLabel", "KryptonWrapLabel", "KryptonLinkLabel", "KryptonCheckBox", "KryptonRadioButton", "KryptonButton", "KryptonGroupBox", "Label", "WrapLabel", "LinkLabel", "CheckBox", "RadioButton", "Button", "GroupBox"
@@ -1882,7 +1882,7 @@ Public Class NetAppCore
 			If poFormContexMenu IsNot Nothing Then
 				' Context menu items share one key space with the form's controls, so their names
 				' must not clash.
-				loLabel = "ContextMenuStrip"
+				lsTypeName = "ContextMenuStrip"
 				For Each loItem As System.Object In poFormContexMenu.Items
 					If TypeOf (loItem) Is System.Windows.Forms.ToolStripSeparator Then Continue For
 					lsText = loItem.Name.ToString.ToLower
@@ -2343,19 +2343,19 @@ Public Class NetAppCore
 		Dim loStream As System.IO.MemoryStream = Nothing
 		Dim lsConnectionString As String = VistaDbConnect(psDatabaseFile)
 		Dim loCmd As VistaDB.Provider.VistaDBCommand = Nothing
-		Dim liPid As String
+		Dim lsValue As String
 
 		Using loConn As New VistaDB.Provider.VistaDBConnection(lsConnectionString)
 			Try
 
 				loConn.Open()
 				loCmd = New VistaDB.Provider.VistaDBCommand(psSql, loConn)
-				liPid = CType(loCmd.ExecuteScalar, String)
+				lsValue = CType(loCmd.ExecuteScalar, String)
 
-				If Len(liPid) Then
+				If Len(lsValue) Then
 					' The scalar comes back as UTF-8 bytes in a stream positioned at 0. An empty
 					' or null value gives Nothing.
-					loStream = New System.IO.MemoryStream(System.Text.Encoding.UTF8.GetBytes(liPid))
+					loStream = New System.IO.MemoryStream(System.Text.Encoding.UTF8.GetBytes(lsValue))
 				End If
 
 			Catch ex As Exception
@@ -2721,13 +2721,13 @@ Public Class NetAppCore
 	Public Shared Function CvDate(ByVal poValue As Object) As String
 
 		Dim lsAnswer As String = ""
-		Dim poFormat As String = NetAppCore.AppSettings.sDateFormat
+		Dim lsFormat As String = NetAppCore.AppSettings.sDateFormat
 
 		Try
 			If (poValue IsNot Nothing) AndAlso (poValue IsNot DBNull.Value) Then
 				' Returns the formatted text, not a Date. String input is parsed with the current
 				' culture, and anything that cannot become a Date gives "".
-				lsAnswer = Format(CType(poValue, Date), poFormat)
+				lsAnswer = Format(CType(poValue, Date), lsFormat)
 			End If
 		Catch ex As Exception
 			lsAnswer = ""
@@ -2740,11 +2740,11 @@ Public Class NetAppCore
 	Public Shared Function CvDate(ByVal psValue As String) As String
 
 		Dim lsAnswer As String = ""
-		Dim poFormat As String = NetAppCore.AppSettings.sDateFormat
+		Dim lsFormat As String = NetAppCore.AppSettings.sDateFormat
 
 		Try
 			If (psValue IsNot Nothing) AndAlso (psValue IsNot DBNull.Value) Then
-				lsAnswer = Format(CType(psValue, Date), poFormat)
+				lsAnswer = Format(CType(psValue, Date), lsFormat)
 			End If
 		Catch ex As Exception
 			lsAnswer = ""
@@ -2788,13 +2788,13 @@ Public Class NetAppCore
 							Dim ldAnswer As Decimal = 0
 							If IsNumeric(lsAnswer) Then
 								Dim lbHasDecimalComma As Boolean = lsAnswer.Contains(",")
-								Dim lsHasDecimalDot As Boolean = lsAnswer.Contains(".")
+								Dim lbHasDecimalDot As Boolean = lsAnswer.Contains(".")
 								If lbHasDecimalComma Then
-									If lsHasDecimalDot Then
+									If lbHasDecimalDot Then
 										lsAnswer = lsAnswer.Replace(NetAppCore.AppSettings.sCurThousandSep, "")
 									End If
 								End If
-								If lsHasDecimalDot Then
+								If lbHasDecimalDot Then
 									ldAnswer = Val_decimal(lsAnswer)
 								Else
 									ldAnswer = CType((lsAnswer), Decimal)
@@ -2850,8 +2850,8 @@ Public Class NetAppCore
 
 	''' <summary> converte in 0 o 1, eventuali valori falsi sono trasformati in 0 veri indipendentemente dal loro valore sono sempre 1</summary>
 	Public Shared Function CvAs01(ByVal pbValue As Boolean) As Integer
-		Dim lbAnswer As Integer = Convert.ToInt32(pbValue)
-		Return lbAnswer
+		Dim liAnswer As Integer = Convert.ToInt32(pbValue)
+		Return liAnswer
 	End Function
 
 	''' <summary> converte in 0 o 1, eventuali valori falsi sono trasformati in 0 veri indipendentemente dal loro valore sono sempre 1</summary>
@@ -2971,7 +2971,7 @@ Public Class NetAppCore
 																						 ) As Microsoft.VisualBasic.Collection
 
 		Dim loFiles As New Microsoft.VisualBasic.Collection
-		Dim loFileName As String
+		Dim lsFileName As String
 
 		Application.DoEvents()
 
@@ -2987,8 +2987,8 @@ Public Class NetAppCore
 				.Multiselect = True
 				' On cancel the Collection is empty; as a VB Collection it is indexed from 1.
 				If .ShowDialog(oOwnerForm) = System.Windows.Forms.DialogResult.OK Then
-					For Each loFileName In ldlg.FileNames
-						loFiles.Add(loFileName)
+					For Each lsFileName In ldlg.FileNames
+						loFiles.Add(lsFileName)
 					Next
 				End If
 				.Dispose()
