@@ -2136,9 +2136,9 @@ Public Class NetAppCore
 				loConn.Open()
 				loCmd = New VistaDB.Provider.VistaDBCommand("Select 1", loConn)
 				loResponse = loCmd.ExecuteScalar
-			Catch inE As Exception
+			Catch ex As Exception
 				lbAnswer = False
-				lsMsg = inE.Message
+				lsMsg = ex.Message
 				ShowMessageOk(lsMsg)
 			Finally
 				If loCmd IsNot Nothing Then
