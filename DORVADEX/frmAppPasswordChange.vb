@@ -31,7 +31,7 @@ Public Class frmAppPasswordChange
         If e.Control AndAlso e.Alt Then
             If e.KeyCode = Keys.Up OrElse e.KeyCode = Keys.Down Then
                 Me.Cursor = Cursors.WaitCursor
-                Dim bNotFound As Boolean = NetAppCore.LocalizeForm(Me, Nothing, Nothing)
+                NetAppCore.LocalizeForm(Me, Nothing, Nothing)
                 Me.Cursor = Cursors.Default
             End If
         End If

@@ -178,14 +178,13 @@ Partial Public Class frmDataReport
       '--- check estensione coerente con il file di export
       '----------------------------------------------------
       Dim lsExportFormatFileExt As String = ExportFileExtension(lsExportFormat)
-      Dim lsDrive As String = ""
       Dim lsFileExt As String
       Dim lsDirName As String
 
       lsFileExt = FileNameToken(lsExportFile, AppFileNameTokenEnum.FileExtension)
       lsDirName = FileNameToken(lsExportFile, AppFileNameTokenEnum.DirectoryName)
       If lsDirName.ToLower = My.Application.Info.DirectoryPath.ToLower Then
-        lsExportFile = lsDrive & lsDirName & "\" & FileNameToken(lsExportFile)
+        lsExportFile = lsDirName & "\" & FileNameToken(lsExportFile)
       End If
       If lsFileExt <> "" And lsFileExt.ToLower <> lsExportFormatFileExt.ToLower Then
         lsExportFile = ExportFileExtensionReplace(lsExportFile, lsExportFormat)

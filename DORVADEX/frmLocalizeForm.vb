@@ -229,7 +229,6 @@ Public Class frmLocalizeForm
 
         If Len(msLanguageCurrent) Then
             Dim cControlText As Collection
-            Dim cRowlText As Collection
             Dim sDataRowsText As String
             Dim sSeparatorR As Char
             Dim sSeparatorC As Char
@@ -709,11 +708,8 @@ Public Class frmLocalizeForm
 
     Private Sub grid_MouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles tgData.MouseClick
         Dim oTDBG As C1.Win.C1TrueDBGrid.C1TrueDBGrid
-        Dim iTag As Integer
 
         oTDBG = CType(sender, C1.Win.C1TrueDBGrid.C1TrueDBGrid)
-
-        iTag = CvInt(oTDBG.Tag)
 
         If oTDBG.PointAt(e.X, e.Y) = C1.Win.C1TrueDBGrid.PointAtEnum.pointAtCaption Then
             menuTgData.Show(oTDBG, e.X, e.Y)
