@@ -76,7 +76,7 @@ Partial Public Class frmDataReport
         End If
 
         'verifia righe selezionate
-        If lbSuccess AndAlso peRowSelector = C1.Win.C1TrueDBGrid.RowSelectorEnum.Visible Then
+        If lbSuccess AndAlso peRowSelector = C1.Win.C1TrueDBGrid.RowSelectorEnum.SelectedRows Then
 
             lnRowSelecteds = poGrid.SelectedRows.Count
             ' Exporting the selected rows needs at least one row picked with the row selector.
@@ -174,7 +174,7 @@ Partial Public Class frmDataReport
             '
             Select Case peRowSelector
 
-                Case RowSelectorEnum.All
+                Case RowSelectorEnum.AllRows
 
                     lnRow = 0
                     lnTotalRows = loTable.Rows.Count
@@ -210,9 +210,9 @@ Partial Public Class frmDataReport
 
                     Next loDRw
 
-                ' Hidden exports only the grid's current row. The count is fixed at 1 and no
+                ' CurrentRow exports only the grid's current row. The count is fixed at 1 and no
                 ' progress is shown.
-                Case RowSelectorEnum.Hidden
+                Case RowSelectorEnum.CurrentRow
 
                     ' This count feeds only the final message.
                     lnTotalRows = 1
@@ -237,7 +237,7 @@ Partial Public Class frmDataReport
                     Next
                     loStream.WriteLine("</Row>")
 
-                Case RowSelectorEnum.Visible
+                Case RowSelectorEnum.SelectedRows
 
                     lnRow = 0
                     lnTotalRows = lnRowSelecteds
@@ -352,7 +352,7 @@ Partial Public Class frmDataReport
         End If
 
         'verifia righe selezionate
-        If lbSuccess AndAlso peRowSelector = C1.Win.C1TrueDBGrid.RowSelectorEnum.Visible Then
+        If lbSuccess AndAlso peRowSelector = C1.Win.C1TrueDBGrid.RowSelectorEnum.SelectedRows Then
 
             lnRowSelecteds = poGrid.SelectedRows.Count
             lbSuccess = (lnRowSelecteds > 0)
@@ -470,7 +470,7 @@ Partial Public Class frmDataReport
             '
             Select Case peRowSelector
 
-                Case RowSelectorEnum.All
+                Case RowSelectorEnum.AllRows
 
                     lnRow = 0
                     ' The sheet counter is reset here, and the new-sheet check applies only
@@ -522,7 +522,7 @@ Partial Public Class frmDataReport
 
                     Next RowNr
 
-                Case RowSelectorEnum.Hidden
+                Case RowSelectorEnum.CurrentRow
 
                     lnTotalRows = 1
                     loStream.WriteLine("<Row>")
@@ -541,7 +541,7 @@ Partial Public Class frmDataReport
                     Next loColumn
                     loStream.WriteLine("</Row>")
 
-                Case RowSelectorEnum.Visible
+                Case RowSelectorEnum.SelectedRows
                     lnRow = 0
                     lnTotalRows = lnRowSelecteds
                     For RowNr As Integer = 0 To lnRowSelecteds - 1

@@ -273,14 +273,14 @@ Partial Public Class frmDataReport
                 moGrid.ExportTo(lsExportFile)
               End If
             Case Else
-              ' This stays 0 when optRows_0 is checked or no row option is checked.
-              Dim leRowSelection As C1.Win.C1TrueDBGrid.RowSelectorEnum = CType(0, C1.Win.C1TrueDBGrid.RowSelectorEnum)
+              ' This stays AllRows when optRows_0 is checked or no row option is checked.
+              Dim leRowSelection As C1.Win.C1TrueDBGrid.RowSelectorEnum = C1.Win.C1TrueDBGrid.RowSelectorEnum.AllRows
 
               '--- prende il tipo di selezione delle righe da esportare
               If optRows_1.Checked Then
-                leRowSelection = CType(1, C1.Win.C1TrueDBGrid.RowSelectorEnum)
+                leRowSelection = C1.Win.C1TrueDBGrid.RowSelectorEnum.SelectedRows
               ElseIf optRows_2.Checked Then
-                leRowSelection = CType(2, C1.Win.C1TrueDBGrid.RowSelectorEnum)
+                leRowSelection = C1.Win.C1TrueDBGrid.RowSelectorEnum.CurrentRow
               End If
 
               If lsExportFormat = "XLS-XML" Then

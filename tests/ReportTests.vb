@@ -185,13 +185,13 @@ Public Class ReportTests
             Dim oGrid As C1.Win.C1TrueDBGrid.C1TrueDBGrid = oForm.tgData
             Dim sXml As String = IO.Path.Combine(msDir, "lista.xml"), sXls As String = IO.Path.Combine(msDir, "lista.xls")
             ' selected rows asked for, none selected: the code's message and no file
-            CallPrivate(oReport, "DataExportXML", oGrid, C1.Win.C1TrueDBGrid.RowSelectorEnum.Visible, sXml)
+            CallPrivate(oReport, "DataExportXML", oGrid, C1.Win.C1TrueDBGrid.RowSelectorEnum.SelectedRows, sXml)
             Assert.Contains("Selezionare una o più righe usando il selettore di riga.", oAnswers.Texts(1))
             Assert.False(IO.File.Exists(sXml))
             oGrid.SelectedRows.Add(0)
             oGrid.SelectedRows.Add(1)
-            CallPrivate(oReport, "DataExportXML", oGrid, C1.Win.C1TrueDBGrid.RowSelectorEnum.Visible, sXml)
-            CallPrivate(oReport, "DataExportXML_XLS", oGrid, C1.Win.C1TrueDBGrid.RowSelectorEnum.All, sXls)
+            CallPrivate(oReport, "DataExportXML", oGrid, C1.Win.C1TrueDBGrid.RowSelectorEnum.SelectedRows, sXml)
+            CallPrivate(oReport, "DataExportXML_XLS", oGrid, C1.Win.C1TrueDBGrid.RowSelectorEnum.AllRows, sXls)
             Dim oXml As Xml.Linq.XDocument = Xml.Linq.XDocument.Load(sXml)
             Assert.Equal({"VatNumber String", "VatInfo String", "VatDate DateTime", "VatChecked Integer"},
                          oXml.Root.Element("Fields").Elements().Take(4).Select(Function(e) e.Attribute("name").Value & " " & e.Attribute("type").Value).ToArray())
@@ -210,14 +210,14 @@ Public Class ReportTests
             Assert.Contains("Esportazione su file XML.XLS " & sXls & " terminata." & vbCrLf & vbCrLf & "Record esportati: 3", oAnswers.Texts(3))
             ' a filtered grid: the spreadsheet holds the rows it shows
             oGrid.Columns("VatNumber").FilterText = "DE"
-            CallPrivate(oReport, "DataExportXML_XLS", oGrid, C1.Win.C1TrueDBGrid.RowSelectorEnum.All, sXls)
+            CallPrivate(oReport, "DataExportXML_XLS", oGrid, C1.Win.C1TrueDBGrid.RowSelectorEnum.AllRows, sXls)
             Assert.Equal({"Partita I.V.A.", "DE000111222"}, Xml.Linq.XDocument.Load(sXls).Descendants(ss + "Row").Select(Function(r) r.Descendants(ss + "Data").First().Value).ToArray())
             ' a column name that is no XML name gets an encoded element name
             Dim oTable As New DataTable
             oTable.Columns.Add("Ragione sociale")
             oTable.Rows.Add("Rossi & C.")
             oGrid.DataSource = oTable
-            CallPrivate(oReport, "DataExportXML", oGrid, C1.Win.C1TrueDBGrid.RowSelectorEnum.All, sXml)
+            CallPrivate(oReport, "DataExportXML", oGrid, C1.Win.C1TrueDBGrid.RowSelectorEnum.AllRows, sXml)
             Assert.Equal("Rossi & C.", Xml.Linq.XDocument.Load(sXml).Root.Element("Row").Element("Ragione_x0020_sociale").Value)
             oForm.Close()
         End Using
