@@ -43,7 +43,7 @@ Partial Public Class frmDataReport
         Try
             ' If the data source is not a DataTable, the cast throws and the error is shown. A
             ' data source of Nothing stops the export below without a message.
-            loTable = CType(CType(poGrid, BaseGrid.Frame).DataSource, DataTable)
+            loTable = CType(poGrid.DataSource, DataTable)
         Catch ex As Exception
             lbSuccess = False
             ShowError(ex.Message)
@@ -324,7 +324,7 @@ Partial Public Class frmDataReport
 
         'estraggo la dattable dalla datasource
         Try
-            loTable = CType(CType(poGrid, BaseGrid.Frame).DataSource, DataTable)
+            loTable = CType(poGrid.DataSource, DataTable)
         Catch ex As Exception
             lbSuccess = False
             ShowError(ex.Message)
