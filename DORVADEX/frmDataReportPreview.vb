@@ -18,7 +18,7 @@ Public Class frmDataReportPreview
     ''' Any exception while setting up the preview skips both printing and the preview window, but
     ''' the form is still closed at the end.
     ''' </summary>
-    Public Sub Go(ByRef poDocument As Object, _
+    Public Sub Go(ByVal poDocument As Object, _
                    ByRef pPrinterSettings As PrinterSettings, _
                    pbPrintSoon As Boolean, _
                    psErrorInfoEx As String _
