@@ -150,8 +150,8 @@ Public Class frmLocalizeForm
         Dim sSeparatorR As String
         Dim sSeparatorC As String
 
-        Dim sType As String
-        Dim sLanguage As String
+        Dim sItemLanguage As String
+        Dim sItemID As String
 
         Dim sText As String
         Dim sTooltipText As String
@@ -172,11 +172,10 @@ Public Class frmLocalizeForm
             sSeparatorC = ChrW(6)
 
             For Each oRow As System.Data.DataRow In moDataTable.Rows
-                sType = CvStr(oRow("ItemLanguage"), False)
-                If sType <> "ITA" Then
-                    ' Despite its name, sLanguage holds the item id. It is the first field, the
-                    ' one DataTableFill uses as the lookup key.
-                    sLanguage = CvStr(oRow("ItemID"), False)
+                sItemLanguage = CvStr(oRow("ItemLanguage"), False)
+                If sItemLanguage <> "ITA" Then
+                    ' The item id is the first field, the one DataTableFill uses as the lookup key.
+                    sItemID = CvStr(oRow("ItemID"), False)
 
                     sText = CvStr(oRow("ItemText"), False)
                     sTooltipText = CvStr(oRow("ItemTooltipText"), False)
@@ -185,7 +184,7 @@ Public Class frmLocalizeForm
                     ' Each record is id, text, tooltip and extra text, and every record ends with
                     ' ChrW(6). For example, "cmdsave" with text "Salva" and empty tooltip and
                     ' extra text gives "cmdsave" ChrW(5) "Salva" ChrW(5) ChrW(5) ChrW(6).
-                    sString = sString & sLanguage & sSeparatorR &
+                    sString = sString & sItemID & sSeparatorR &
                                         sText & sSeparatorR &
                                         sTooltipText & sSeparatorR &
                                         sExtraText & sSeparatorC
