@@ -27,16 +27,16 @@ Partial Public Class frmDataReport
     Dim loDataColumn As DataColumn
     Dim loRow As DataRow
     Dim loValue As Object
-    Dim lsFields(31) As String
+    Dim lsControlChars(31) As String
     Dim lsValue As String
     Dim lsFileName As String
     Dim lsLine As String
     Dim lsFieldSeparator As String
     Dim lsStringDelimiter As String
-    Dim lsTableColumnSeparator As String
+    Dim lsTypeCode As String
     Dim lsHeader As String
     Dim lsDataColumns As String
-    Dim lsFiltro As String
+    Dim lsColumnRecord As String
 
     '*** predispone il file da generare ***
     lsFileName = psFileName
@@ -121,11 +121,11 @@ Partial Public Class frmDataReport
       For liCol = 1 To 31
         ' Index n holds the control character with code n, for n from 1 to 31; index 0 stays
         ' unused. The WAF framing below uses codes 4, 5, 6, 14 and 15.
-        lsFields(liCol) = Chr(liCol)
+        lsControlChars(liCol) = Chr(liCol)
       Next liCol
 
       '*** creazione intestazione WAF ***
-      lsHeader = (lsFields(4) & "WAF" & lsFields(5) & "2.0" & lsFields(5) & "DBA" & lsFields(6))
+      lsHeader = (lsControlChars(4) & "WAF" & lsControlChars(5) & "2.0" & lsControlChars(5) & "DBA" & lsControlChars(6))
 
       loWriter.Write(lsHeader)
 
@@ -133,37 +133,37 @@ Partial Public Class frmDataReport
       lsDataColumns = ""
       ' The column definition record starts with code 14 and ends with code 6. Each column adds
       ' code 5, a one-character type code and then the DataField name.
-      lsFiltro = lsFields(14) & lsFieldSeparator & lsFields(5) & lsStringDelimiter
+      lsColumnRecord = lsControlChars(14) & lsFieldSeparator & lsControlChars(5) & lsStringDelimiter
 
       '*** ricostruisce le definizioni delle colonne da esportare ***
       For Each loColumn In poGrid.Columns
         leType = SystemTypeIs(loColumn.DataType, True, False)
         lsValue = loColumn.DataField
-        lsTableColumnSeparator = ""
+        lsTypeCode = ""
         ' The type codes are 0 for text, 1 for numbers, 2 for dates, and 3 for unknown or binary.
         ' Any other kind leaves the code empty, so the name follows code 5 directly.
         Select Case leType
           Case AppObjectTypeIsEnum.isString
-            lsTableColumnSeparator = "0"
+            lsTypeCode = "0"
           Case AppObjectTypeIsEnum.isNumeric
-            lsTableColumnSeparator = "1"
+            lsTypeCode = "1"
           Case AppObjectTypeIsEnum.isDate
-            lsTableColumnSeparator = "2"
+            lsTypeCode = "2"
           Case AppObjectTypeIsEnum.isUnknown, AppObjectTypeIsEnum.isBinary
-            lsTableColumnSeparator = "3"
+            lsTypeCode = "3"
         End Select
         lsDataColumns = lsDataColumns & "," & lsValue
-        lsFiltro = lsFiltro & lsFields(5) & lsTableColumnSeparator & lsValue
+        lsColumnRecord = lsColumnRecord & lsControlChars(5) & lsTypeCode & lsValue
       Next
 
       '*** scarta il primo separatore ***
       lsDataColumns = Mid(lsDataColumns, 2)
-      lsFiltro = lsFiltro & lsFields(6)
+      lsColumnRecord = lsColumnRecord & lsControlChars(6)
 
       '*** scrive le informazioni sull'header WAF ***
       If (Len(lsDataColumns) <> 0) Then
 
-        loWriter.Write(lsFiltro)
+        loWriter.Write(lsColumnRecord)
 
         '*** verifica come processare le righe del recordset ***
         Select Case peRowSelector
@@ -210,11 +210,11 @@ Partial Public Class frmDataReport
                 ElseIf (lsValue.ToLower = "false") Then
                   lsValue = "0"
                 End If
-                lsLine = lsLine & lsFields(5) & lsValue
+                lsLine = lsLine & lsControlChars(5) & lsValue
               Next loDataColumn
 
               '*** scrive il record nello stream di output ***
-              lsLine = (lsFields(15) & Mid(lsLine, 2) & lsFields(6))
+              lsLine = (lsControlChars(15) & Mid(lsLine, 2) & lsControlChars(6))
               loWriter.Write(lsLine)
 
             Next loRow
@@ -247,10 +247,10 @@ Partial Public Class frmDataReport
               ElseIf (lsValue.ToLower = "false") Then
                 lsValue = "0"
               End If
-              lsLine = lsLine & lsFields(5) & lsValue
+              lsLine = lsLine & lsControlChars(5) & lsValue
             Next loColumn
 
-            lsLine = (lsFields(15) & Mid(lsLine, 2) & lsFields(6))
+            lsLine = (lsControlChars(15) & Mid(lsLine, 2) & lsControlChars(6))
             loWriter.Write(lsLine)
 
           Case RowSelectorEnum.SelectedRows
@@ -290,10 +290,10 @@ Partial Public Class frmDataReport
                 ElseIf (lsValue.ToLower = "false") Then
                   lsValue = "0"
                 End If
-                lsLine = lsLine & lsFields(5) & lsValue
+                lsLine = lsLine & lsControlChars(5) & lsValue
               Next loColumn
 
-              lsLine = (lsFields(15) & Mid(lsLine, 2) & lsFields(6))
+              lsLine = (lsControlChars(15) & Mid(lsLine, 2) & lsControlChars(6))
               loWriter.Write(lsLine)
 
             Next liCol
@@ -337,7 +337,7 @@ Partial Public Class frmDataReport
                             ByVal peCsvEncoding As System.Text.Encoding,
                             ByVal pbLocaleNumberFormat As Boolean,
                             ByVal pbLocaleDateFormat As Boolean)
-    Dim llCom As Boolean
+    Dim lbHeader As Boolean
     Dim lbTable As Boolean
     Dim lbTrovato As Boolean
     Dim lbResult As Boolean = True
@@ -365,7 +365,7 @@ Partial Public Class frmDataReport
     lsFileName = psFileName
     lsFieldSeparator = ""
     lsStringDelimiter = ""
-    llCom = False
+    lbHeader = False
     lbTable = False
     lbTrovato = False
     liCount = 0
@@ -431,7 +431,7 @@ Partial Public Class frmDataReport
       ' The suffix is read after upper-casing. "X" turns on both the header line and the table
       ' definition, while "H" turns on the header line only.
       psCsvFormat = psCsvFormat.ToUpper
-      llCom = (Strings.Right(psCsvFormat, 1) = "H" Or Strings.Right(psCsvFormat, 1) = "X")
+      lbHeader = (Strings.Right(psCsvFormat, 1) = "H" Or Strings.Right(psCsvFormat, 1) = "X")
       lbTable = (Strings.Right(psCsvFormat, 1) = "X")
       ' A format not listed here leaves both the separator and the delimiter empty.
       Select Case psCsvFormat
@@ -522,7 +522,7 @@ Partial Public Class frmDataReport
       If (Len(lsDataColumns) <> 0) Then
 
         '*** scrive l'intestazione di colonna ***
-        If (llCom = True) Then
+        If (lbHeader = True) Then
           loWriter.WriteLine(lsLine)
         End If
 

@@ -678,16 +678,16 @@ Partial Public Class frmDataReport
     Dim li As Integer = 0
     Dim liSelectedIndex As Integer = -1
     Dim lsSelPrinter As String
-    Dim lsDoc As String
+    Dim lsPrinter As String
 
     lsSelPrinter = mcPrintDocument.PrinterSettings.PrinterName
     lstPrinters.Items.Clear()
 
-    For Each lsDoc In Drawing.Printing.PrinterSettings.InstalledPrinters
+    For Each lsPrinter In Drawing.Printing.PrinterSettings.InstalledPrinters
       ' Items.Add returns the index of the new entry, which is kept so the previous printer can be
       ' reselected.
-      li = lstPrinters.Items.Add(lsDoc)
-      If lsDoc = lsSelPrinter Then
+      li = lstPrinters.Items.Add(lsPrinter)
+      If lsPrinter = lsSelPrinter Then
         liSelectedIndex = li
       End If
     Next
