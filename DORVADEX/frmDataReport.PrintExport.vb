@@ -178,14 +178,13 @@ Partial Public Class frmDataReport
       '--- check estensione coerente con il file di export
       '----------------------------------------------------
       Dim lsExportFormatFileExt As String = ExportFileExtension(lsExportFormat)
-      Dim lsDrive As String = ""
       Dim lsFileExt As String
       Dim lsDirName As String
 
       lsFileExt = FileNameToken(lsExportFile, AppFileNameTokenEnum.FileExtension)
       lsDirName = FileNameToken(lsExportFile, AppFileNameTokenEnum.DirectoryName)
       If lsDirName.ToLower = My.Application.Info.DirectoryPath.ToLower Then
-        lsExportFile = lsDrive & lsDirName & "\" & FileNameToken(lsExportFile)
+        lsExportFile = lsDirName & "\" & FileNameToken(lsExportFile)
       End If
       If lsFileExt <> "" And lsFileExt.ToLower <> lsExportFormatFileExt.ToLower Then
         lsExportFile = ExportFileExtensionReplace(lsExportFile, lsExportFormat)
@@ -274,14 +273,14 @@ Partial Public Class frmDataReport
                 moGrid.ExportTo(lsExportFile)
               End If
             Case Else
-              ' This stays 0 when optRows_0 is checked or no row option is checked.
-              Dim leRowSelection As C1.Win.C1TrueDBGrid.RowSelectorEnum = CType(0, C1.Win.C1TrueDBGrid.RowSelectorEnum)
+              ' This stays AllRows when optRows_0 is checked or no row option is checked.
+              Dim leRowSelection As C1.Win.C1TrueDBGrid.RowSelectorEnum = C1.Win.C1TrueDBGrid.RowSelectorEnum.AllRows
 
               '--- prende il tipo di selezione delle righe da esportare
               If optRows_1.Checked Then
-                leRowSelection = CType(1, C1.Win.C1TrueDBGrid.RowSelectorEnum)
+                leRowSelection = C1.Win.C1TrueDBGrid.RowSelectorEnum.SelectedRows
               ElseIf optRows_2.Checked Then
-                leRowSelection = CType(2, C1.Win.C1TrueDBGrid.RowSelectorEnum)
+                leRowSelection = C1.Win.C1TrueDBGrid.RowSelectorEnum.CurrentRow
               End If
 
               If lsExportFormat = "XLS-XML" Then
@@ -679,16 +678,16 @@ Partial Public Class frmDataReport
     Dim li As Integer = 0
     Dim liSelectedIndex As Integer = -1
     Dim lsSelPrinter As String
-    Dim lsDoc As String
+    Dim lsPrinter As String
 
     lsSelPrinter = mcPrintDocument.PrinterSettings.PrinterName
     lstPrinters.Items.Clear()
 
-    For Each lsDoc In Drawing.Printing.PrinterSettings.InstalledPrinters
+    For Each lsPrinter In Drawing.Printing.PrinterSettings.InstalledPrinters
       ' Items.Add returns the index of the new entry, which is kept so the previous printer can be
       ' reselected.
-      li = lstPrinters.Items.Add(lsDoc)
-      If lsDoc = lsSelPrinter Then
+      li = lstPrinters.Items.Add(lsPrinter)
+      If lsPrinter = lsSelPrinter Then
         liSelectedIndex = li
       End If
     Next
