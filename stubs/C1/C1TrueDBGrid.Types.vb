@@ -18,14 +18,11 @@ Namespace C1.Win.C1TrueDBGrid
         AtDataArea
     End Enum
 
-    ''' <summary>Which rows an export takes: the code uses both sets of names for the same three choices.</summary>
+    ''' <summary>Which rows an export takes.</summary>
     Public Enum RowSelectorEnum
         AllRows = 0
         SelectedRows = 1
         CurrentRow = 2
-        All = 0
-        Visible = 1
-        Hidden = 2
     End Enum
 
     Public Enum CellTipEnum

@@ -4,25 +4,10 @@
 ' inverted views, row and cell styles, edit/add/delete events, unbound rows, the designer's columns
 ' from PropBag). The DataGridView runs in virtual mode over the table's DefaultView; its last line
 ' adds rows (Mono's own add-new line for bound grids fails).
-Namespace C1.Win.C1TrueDBGrid.BaseGrid
-    ''' <summary>The frame the grid derives from; the project reads DataSource through it.</summary>
-    Public MustInherit Class Frame
-        Inherits UserControl
-        Implements System.ComponentModel.ISupportInitialize
-
-        Public MustOverride Property DataSource As Object
-
-        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
-        End Sub
-
-        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
-        End Sub
-    End Class
-End Namespace
-
 Namespace C1.Win.C1TrueDBGrid
     Public Class C1TrueDBGrid
-        Inherits BaseGrid.Frame
+        Inherits UserControl
+        Implements System.ComponentModel.ISupportInitialize
 
         Private Const CellButtonWidth As Integer = 16
         ' Grid shows the table's rows (Normal view); AltGrid shows the read-only GroupBy, Inverted and Form views.
@@ -266,7 +251,7 @@ Namespace C1.Win.C1TrueDBGrid
 #End Region
 
 #Region " Binding and rows "
-        Public Overrides Property DataSource As Object
+        Public Property DataSource As Object
             Get
                 Return mSource
             End Get
@@ -274,6 +259,12 @@ Namespace C1.Win.C1TrueDBGrid
                 SetDataBinding(value, "", True)
             End Set
         End Property
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+        End Sub
 
         ''' <summary>Unbound mode: an empty table of text columns that AddRow fills.</summary>
         Public Sub SetDataBinding()
