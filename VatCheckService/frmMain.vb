@@ -1,9 +1,3 @@
-Imports NetAppCore.Common
-Imports NetAppCore.Common.Data
-Imports NetAppCore.Activation
-Imports NetAppCore.Identity
-Imports NetAppCore.Printing
-Imports NetAppOLEDB.Identity
 Imports VatCheckService.eu.europa.ec
 Imports VistaDB.Provider
 Imports Microsoft.Win32

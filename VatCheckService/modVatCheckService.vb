@@ -12,8 +12,6 @@ Imports VistaDB
 
 Imports DORVADEX.NetAppCore
 Imports DORVADEX.NetAppCore.AppSettings
-Imports DORVADEX.NetAppIdentity.AppUsers
-Imports DORVADEX.NetAppOLEDB.Compliance
 
 
 Module modVatCheckService
