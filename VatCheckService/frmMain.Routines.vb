@@ -135,7 +135,7 @@ Partial Public Class frmMain
   Private Function VATCheck(ByVal psVatNumber As String, pbCheckEx As Boolean) As Boolean
     Dim lbReturn, lbData, lbError, lbOk As Boolean
     Dim lsInfo, lsName, lsAddress, lsRequestID, lsVatCountry, lsVatNumber, lsMessage As String
-    Dim lsVatCompany, lsVatAddress As String
+    Dim lsVatCompany, lsVatCompanyType As String
     Dim lnX As Integer
     Dim ldDate As Date
     Dim lbValid As Boolean
@@ -187,34 +187,34 @@ Partial Public Class frmMain
               '--- Esecuzione del check alla webservice del VIES
               If pbCheckEx Then
                 lsVatCompany = ""
-                lsVatAddress = ""
-                Dim lsValueA, lsValueB, lsValueC, lsValueD As String
-                Dim lnField1, lnField2, lnField3, lnField4, lnField5 As Integer
-                Dim lbFieldV, lbFieldM, lbFieldP, lbFieldN, lbFieldS As Boolean
+                lsVatCompanyType = ""
+                Dim lsVatStreet, lsVatPostcode, lsVatAddress, lsVatCity As String
+                Dim lnNameMatch, lnCompanyTypeMatch, lnStreetMatch, lnPostcodeMatch, lnCityMatch As Integer
+                Dim lbNameMatchSpecified, lbCompanyTypeMatchSpecified, lbStreetMatchSpecified, lbPostcodeMatchSpecified, lbCityMatchSpecified As Boolean
 
-                lsValueA = ""
-                lsValueB = ""
-                lsValueD = ""
-                lsValueC = ""
-                lnField1 = Nothing
-                lnField2 = Nothing
-                lnField3 = Nothing
-                lnField4 = Nothing
-                lnField5 = Nothing
-                lbFieldV = False
-                lbFieldM = False
-                lbFieldP = False
-                lbFieldN = False
-                lbFieldS = False
+                lsVatStreet = ""
+                lsVatPostcode = ""
+                lsVatCity = ""
+                lsVatAddress = ""
+                lnNameMatch = Nothing
+                lnCompanyTypeMatch = Nothing
+                lnStreetMatch = Nothing
+                lnPostcodeMatch = Nothing
+                lnCityMatch = Nothing
+                lbNameMatchSpecified = False
+                lbCompanyTypeMatchSpecified = False
+                lbStreetMatchSpecified = False
+                lbPostcodeMatchSpecified = False
+                lbCityMatchSpecified = False
 
                 ' Only this call returns a request ID. With checkVat the VatRequestID column is
                 ' stored empty.
                 ldDate = moService.checkVatApprox(lsVatCountry, lsVatNumber,
-                                                lsVatCompany, lsVatAddress, lsValueA, lsValueB, lsValueD,
+                                                lsVatCompany, lsVatCompanyType, lsVatStreet, lsVatPostcode, lsVatCity,
                                                 AppInfo.sRequesterCountryCode, AppInfo.sRequesterVatNumber,
-                                                lbValid, lsValueC, lnField1, lbFieldV, lnField2, lbFieldM, lnField3, lbFieldP, lnField4, lbFieldN, lnField5, lbFieldS, lsRequestID)
+                                                lbValid, lsVatAddress, lnNameMatch, lbNameMatchSpecified, lnCompanyTypeMatch, lbCompanyTypeMatchSpecified, lnStreetMatch, lbStreetMatchSpecified, lnPostcodeMatch, lbPostcodeMatchSpecified, lnCityMatch, lbCityMatchSpecified, lsRequestID)
                 lsName = IIf(lsVatCompany Is Nothing, "", lsVatCompany)
-                lsAddress = IIf(lsValueC Is Nothing, "", lsValueC)
+                lsAddress = IIf(lsVatAddress Is Nothing, "", lsVatAddress)
               Else
                 '--- Esecuzione del check alla webservice del VIES (regular way --> retro compatibilità)
                 ldDate = moService.checkVat(lsVatCountry, lsVatNumber,
