@@ -239,7 +239,7 @@ Partial Public Class frmMain
             'processa variazione lingua
             Me.Cursor = Cursors.WaitCursor
 
-            Dim lResult As Boolean = LocalizeForm(Me, Nothing, Nothing)
+            LocalizeForm(Me, Nothing, Nothing)
             Me.Cursor = Cursors.Default
         End If
     End Sub
@@ -347,7 +347,6 @@ Partial Public Class frmMain
 
         'da stringa di connessione
         Dim oDataReader As OleDbDataReader
-        Dim oDataReaderVDB As VistaDBDataReader
 
         Dim sMacroID As String
         Dim sQuery As String
@@ -460,7 +459,6 @@ Partial Public Class frmMain
                     ' example, "3 - Customers" gives ItemID 3. CInt(Val()) turns any non-digit
                     ' into 0, so the SQL text always receives an integer.
                     sMacroID = Strings.Left(cmbImport.Text, 1)
-                    oDataReaderVDB = Nothing
                     oDataReader = Nothing
 
                     sQuery = VistaDbRead("Select ItemValue From [AppQuery] Where ItemID = " & CInt(Val(sMacroID)).ToString, AppInfo.sAppFileVDB, AppConvertAsEnum.AsString)

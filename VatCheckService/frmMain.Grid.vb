@@ -91,7 +91,6 @@ Partial Public Class frmMain
         Dim oGrid As C1TrueDBGrid = sender
         ' GridKeyDown reports whether the key changed data that must be saved.
         Dim bUpdate As Boolean = GridKeyDown(oGrid, e)
-        sender = oGrid
         If bUpdate Then DataUpdate()
 
     End Sub
@@ -100,7 +99,6 @@ Partial Public Class frmMain
 
         Dim oGrid As C1TrueDBGrid = sender
         e.KeyChar = GridKeyPress(oGrid, e, EditTypeSimpleEnum.bySystemType)
-        sender = oGrid
 
     End Sub
 
@@ -199,7 +197,6 @@ Partial Public Class frmMain
     Private Sub grid_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles tgData.MouseClick
 
         Dim oGrid As C1TrueDBGrid = sender
-        Dim nTab As Integer = CvInt(oGrid.Tag)
         If oGrid.PointAt(e.X, e.Y) = C1.Win.C1TrueDBGrid.PointAtEnum.AtColumnHeader Then
             menuTgData.Show(oGrid, e.X, e.Y)
         End If

@@ -433,7 +433,7 @@ Partial Public Class frmMain
   End Sub
 
   Private Function VatImport(ByRef poVdbConnection As VistaDBConnection, ByVal psVatRow As String) As Boolean
-    Dim lsVatNumber, lsVatInfo, lsSQL, lsCmd As String
+    Dim lsVatNumber, lsVatInfo, lsSQL As String
     Dim lnPos, lnRowCount As Integer
     Dim lbReturn As Boolean
 
@@ -466,11 +466,9 @@ Partial Public Class frmMain
       lsVatInfo = Replace(lsVatInfo, "'", "`")
       lsVatInfo = Strings.Left(lsVatInfo, 1024)
 
-      lsCmd = lsSQL
-
       ShowMessagePopup(Me, lsVatNumber)
       lbReturn = True
-      Using oCmd As New VistaDBCommand(lsCmd, poVdbConnection)
+      Using oCmd As New VistaDBCommand(lsSQL, poVdbConnection)
         Try
           oCmd.Parameters.AddWithValue("@VatNumber", lsVatNumber)
           oCmd.Parameters.AddWithValue("@VatInfo", lsVatInfo)
