@@ -357,7 +357,7 @@ Public Class frmConfig
         '
     End Sub
     '
-    Private Sub DataRefresh(ByVal piDataIndex As String)
+    Private Sub DataRefresh(ByVal piDataIndex As Integer)
         '
         Dim iAffectedRows As Integer
         Dim sConn As String
@@ -425,7 +425,7 @@ Public Class frmConfig
         Catch ex As Exception
             ' On failure the error is shown and the grid stays unbound, with DataSource cleared
             ' above.
-            ShowError(ex.Message.ToString())
+            ShowError(ex.Message)
         End Try
         '
     End Sub
@@ -443,7 +443,7 @@ Public Class frmConfig
             '
             Me.Cursor = Cursors.Default
             '
-            ShowError(ex.Message.ToString())
+            ShowError(ex.Message)
             '
         End Try
         '
@@ -553,12 +553,12 @@ Public Class frmConfig
         '
         Dim iType As Integer
         Dim iCol As Integer
-        Dim oGrid As Object
+        Dim oDisplayCol As Object
         Dim oCol As C1.Win.C1TrueDBGrid.C1DataColumn
         Dim sColData As String
         Dim sColDesc As String
         Dim sNewText As String
-        Dim sSQL As String
+        Dim sConnect As String
         Dim bExec As Boolean
         '
         With sender
@@ -571,8 +571,8 @@ Public Class frmConfig
                     '
                     iCol = e.ColIndex
                     ' e.ColIndex is read against the display columns of the focused split.
-                    oGrid = sender.FocusedSplit.DisplayColumns(iCol)
-                    oCol = oGrid.DataColumn
+                    oDisplayCol = sender.FocusedSplit.DisplayColumns(iCol)
+                    oCol = oDisplayCol.DataColumn
                     sColData = oCol.DataField.ToLower
                     sColDesc = oCol.Text
                     '
@@ -591,18 +591,18 @@ Public Class frmConfig
                         '
                     ElseIf sColData = "ItemInfo".ToLower Then
                         '
-                        sSQL = txtConnect.Text.Trim()
+                        sConnect = txtConnect.Text.Trim()
                         '
-                        If Len(sSQL) Then
+                        If Len(sConnect) Then
                             '
                             sColDesc = CvStr(tgData_0.Columns("ItemValue").Text, False)
                             '
                             If Len(sColDesc) Then
-                                ' In this branch sSQL holds the connection string taken from
+                                ' In this branch sConnect holds the connection string taken from
                                 ' txtConnect, and sColDesc holds the query text of the current
                                 ' row. The query is therefore run against the connection in use,
                                 ' not against one stored in the row.
-                                bExec = OleDbExecute(sColDesc, sSQL, True)
+                                bExec = OleDbExecute(sColDesc, sConnect, True)
                                 If bExec Then
                                     ShowMessageOk(":#303#:OK: esecuzione della query riuscita.")
                                 End If
