@@ -105,8 +105,6 @@ Partial Class frmSplash
 
     End Sub
     Friend WithEvents panBack As ComponentFactory.Krypton.Toolkit.KryptonPanel
-    Friend WithEvents AppName As System.Windows.Forms.Label
-    Friend WithEvents DorvadexWeb As System.Windows.Forms.Label
     Friend WithEvents KryptonLabel2 As ComponentFactory.Krypton.Toolkit.KryptonLabel
     Friend WithEvents KryptonLabel1 As ComponentFactory.Krypton.Toolkit.KryptonLabel
     Friend WithEvents KryptonLabel3 As ComponentFactory.Krypton.Toolkit.KryptonLabel
