@@ -1,6 +1,6 @@
 '=========================================================================================================================
 '
-' Module		:   AppInfoVCS.vb
+' Module		:   modVatCheckService.vb
 '
 ' Description	:	This module contains specific VAT application functions like read/write of the application settings
 '                   and of the vat retry and proxy settings, all stored in the application database file
